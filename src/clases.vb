@@ -589,3 +589,9 @@ Public Class cPerfilAcceso
         Operacion = 0
     End Sub
 End Class
+
+Public Enum Operacion
+    Sin_Operacion = 0
+    Inserta = 1
+    Modifica = 2
+End Enum
