@@ -248,7 +248,6 @@ Partial Public Class FormPrincipal
             oAud.Operacion = msgEDIT
             oAud.Despues = "Empresa: " & oSistemaCFG.Empresa & "; CUIT: " & oSistemaCFG.CUIT & "; TimeOut: " & oSistemaCFG.TimeOut & "; Reintentos: " & oSistemaCFG.Reintentos & "; BD: " & oSistemaCFG.tipoBD
             fGrabarAuditoria(oAud, oCNX, "Parametros")
-            MessageBox.Show("Los parametros se grabaron con exito.", "Parametros", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MessageBox.Show("No se pudieron grabar los parametros. Error: " & ex.Message, "Parametros", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
