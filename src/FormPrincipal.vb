@@ -9,7 +9,7 @@ Partial Public Class FormPrincipal
     ''' the database. Depending on the checkbox it can erase the device, and it always audits the
     ''' read.
     ''' </summary>
-    Private Sub btnLeer_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnLeer_Click(sender As System.Object, e As System.EventArgs) Handles btnLeer.Click
         Dim sComando As String
         Dim sFechaActual As String
         Dim sTipoBorrado As String
@@ -370,12 +370,12 @@ fFin:
             If chkBorrarAutomatico.Checked Then
                 If iCantRegistros > iBuffer Then
                     If MessageBox.Show("Se corto la descarga de fichadas. Desea borrar de todos modos las fichadas del equipo?", "Borrar fichadas del registrador?", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
-                        Exit Sub
+                        GoTo fCerrar
                     End If
                 Else
                     If iCantErroneas > 0 Then
                         If MessageBox.Show("El sistema esta por borrar el registrador pero hubieron fichadas erroneas las cuales fueron descargadas y marcadas en el archivo. Desea cancelar el borrado?", "Borrar fichadas del registrador?", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
-                            Exit Sub
+                            GoTo fCerrar
                         End If
                     End If
                 End If
@@ -430,6 +430,8 @@ fFin:
                 lvResultados = fInterlinearLista(lvResultados, Color.LightYellow)
             End If
 
+' A cancelled erase comes here too, so the port and the log are closed and the read audited.
+fCerrar:
             puertoSerie.Close()
 
             oAuditoria = New Rugby.cAuditoria
@@ -452,6 +454,7 @@ fFin:
             ' Every failure in this block ends here, including CInt on an empty or non-numeric
             ' port speed, timeout or clock number.
             MessageBox.Show("No existe o no se puede abrir el puerto serie seleccionado", "Error de puerto serie", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            lvResultados.Items.Add(" > Error: " & ex.Message)
         End Try
 
         fichero.Close()
@@ -459,7 +462,7 @@ fFin:
         lvResultados.Items(lvResultados.Items.Count - 1).EnsureVisible()
     End Sub
 
-    Private Sub btnBorrar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnBorrar_Click(sender As System.Object, e As System.EventArgs) Handles btnBorrar.Click
         Dim oAuditoria As cAuditoria
         Dim sComando As String
 
@@ -545,7 +548,7 @@ fFin:
 
     End Sub
 
-    Private Sub btnFechaHora_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnFechaHora_Click(sender As System.Object, e As System.EventArgs) Handles btnFechaHora.Click
         Dim oAuditoria As cAuditoria
         Dim sFecha As String
         Dim sComando As String

@@ -4,6 +4,8 @@
 set -eu
 cd "$(dirname "$0")/.."
 dotnet build tests/Rugby.Tests/Rugby.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+bash stubs/RugbyDevice/dispositivo.sh --build
+export LD_PRELOAD=$PWD/stubs/RugbyDevice/bin/ptyioctl.so
 OUT=tests/Rugby.Tests/bin/Debug/net48
 cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$OUT"/
 cd "$OUT"

@@ -57,7 +57,7 @@ Public Module Programa
             Mensajes.Add(If(oTexto Is Nothing, f.Text, CStr(oTexto.GetValue(f))))
             Dim aBotones = f.Controls.OfType(Of Button)().ToList()
             Dim r As DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue(), aBotones(0).DialogResult)
-            Dim oBoton = aBotones.FirstOrDefault(Function(b) b.DialogResult = r)
+            Dim oBoton = aBotones.FirstOrDefault(Function(b) b.DialogResult = r Or b.Text.Replace("&", "") = r.ToString())
             If oBoton Is Nothing Then oBoton = aBotones(0)
             oBoton.PerformClick()
         Next
@@ -127,3 +127,27 @@ Public Module Programa
         Esperar(100)
     End Sub
 End Module
+
+''' <summary>A Rugby device stand-in on the port named sPuerto in the program's folder, while it lives.</summary>
+Public Class Equipo
+    Implements IDisposable
+    Private ReadOnly oProceso As Process
+    Public ReadOnly Property Registros As String
+
+    Public Sub New(sPuerto As String, iNumero As Integer, sModelo As String, ParamArray asRegistros As String())
+        Registros = IO.Path.Combine(Carpeta, sPuerto & ".txt")
+        IO.File.WriteAllLines(Registros, asRegistros)
+        Dim sScript As String = IO.Path.Combine(Carpeta, "..", "..", "..", "..", "..", "stubs", "RugbyDevice", "dispositivo.sh")
+        oProceso = Process.Start(New ProcessStartInfo("bash", String.Join(" ", {sScript, IO.Path.Combine(Carpeta, sPuerto), iNumero, sModelo, Registros})) With {.UseShellExecute = False})
+        Dim fin As Date = Now.AddSeconds(20)
+        While Not IO.File.Exists(IO.Path.Combine(Carpeta, sPuerto & ".equipo")) And Now < fin
+            Threading.Thread.Sleep(100)
+        End While
+        Threading.Thread.Sleep(1500)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Process.Start("kill", "-TERM " & oProceso.Id).WaitForExit()
+        oProceso.WaitForExit(5000)
+    End Sub
+End Class
