@@ -215,7 +215,7 @@ Namespace DevComponents.DotNetBar
         Public Property HotTrackingStyle As eHotTrackingStyle
         Friend Overrides Function Control() As Control
             If oBoton Is Nothing Then
-                oBoton = New Button With {.FlatStyle = FlatStyle.Flat, .TextAlign = ContentAlignment.MiddleLeft, .Tag = Me, .Height = 24}
+                oBoton = New BotonSinEscala With {.FlatStyle = FlatStyle.Flat, .TextAlign = ContentAlignment.MiddleLeft, .Tag = Me, .Height = 24}
                 oBoton.FlatAppearance.BorderSize = 0
                 AddHandler oBoton.Click, Sub() OnClick()
                 ActualizarControl()
@@ -228,6 +228,13 @@ Namespace DevComponents.DotNetBar
             oBoton.Enabled = Enabled
             oBoton.ForeColor = ForeColor
             If Cursor IsNot Nothing Then oBoton.Cursor = Cursor
+        End Sub
+    End Class
+
+    ''' <summary>The form's font scaling leaves a Mono button without its text, so the entry keeps its size.</summary>
+    Friend Class BotonSinEscala
+        Inherits Button
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
         End Sub
     End Class
 
@@ -315,21 +322,25 @@ Namespace DevComponents.DotNetBar
         Public Property Images As ImageList
         Public Property ThemeAware As Boolean
 
+        ''' <summary>Keeps one control per group and item, in order, showing those that are visible.</summary>
         Private Sub Distribuir()
             SuspendLayout()
-            Controls.Clear()
             Dim iAncho As Integer = Math.Max(ClientSize.Width - 8, 50)
+            Dim iOrden As Integer = 0
             For Each oGrupo As BaseItem In Groups
-                If Not oGrupo.Visible Then Continue For
-                Controls.Add(oGrupo.Control())
-                oGrupo.Control().Width = iAncho
+                Ubicar(oGrupo.Control(), oGrupo.Visible, iAncho, iOrden)
                 For Each oItem As BaseItem In oGrupo.SubItems
-                    If Not oItem.Visible Then Continue For
-                    Controls.Add(oItem.Control())
-                    oItem.Control().Width = iAncho
+                    Ubicar(oItem.Control(), oGrupo.Visible And oItem.Visible, iAncho, iOrden)
                 Next
             Next
             ResumeLayout()
+        End Sub
+        Private Sub Ubicar(oControl As Control, bVisible As Boolean, iAncho As Integer, ByRef iOrden As Integer)
+            If Not Controls.Contains(oControl) Then Controls.Add(oControl)
+            Controls.SetChildIndex(oControl, iOrden)
+            iOrden += 1
+            oControl.Width = iAncho
+            oControl.Visible = bVisible
         End Sub
         Protected Overrides Sub OnSizeChanged(e As EventArgs)
             MyBase.OnSizeChanged(e)
