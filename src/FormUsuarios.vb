@@ -8,6 +8,7 @@ Public Class formUsuarios
         Dim sCriterioBusqueda As String
 
         sCriterioBusqueda = "select * from usuarios order by apellido, nombre"
+        ebgRondas.Visible = True
         cbBuscarPor.Items.Clear()
         cbBuscarPor.Items.Add("Usuario")
         cbBuscarPor.Items.Add("Apellido")

@@ -42,6 +42,8 @@ Public Module Programa
                               accion()
                           Catch ex As Exception
                               exError = ex
+                          Finally
+                              Cerrar()
                           End Try
                           listo.Set()
                       End Sub)
@@ -151,3 +153,19 @@ Public Class Equipo
         oProceso.WaitForExit(5000)
     End Sub
 End Class
+
+Public Module Acciones
+    ''' <summary>Chooses a row of a list as a click on it does.</summary>
+    Public Sub Elegir(lv As ListView, i As Integer)
+        lv.SelectedItems.Clear()
+        lv.FocusedItem = lv.Items(i)
+        lv.Items(i).Selected = True
+        Esperar(100)
+    End Sub
+
+    ''' <summary>Clicks a control as the mouse does, for those that have no PerformClick.</summary>
+    Public Sub Clic(oControl As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {EventArgs.Empty})
+        Esperar(100)
+    End Sub
+End Module
