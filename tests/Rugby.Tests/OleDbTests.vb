@@ -37,7 +37,8 @@ Public Class OleDbTests
     <Fact>
     Public Sub AuditRowsAreListedWithAQueryInsideTheOpenReader()
         BaseNueva()
-        Valor("insert into usuarios (apellido, nombre, login) values ('Perez', 'Ana', 'ana'), ('Diaz', 'Luis', 'luis')")
+        AltaUsuario("Perez", "Ana", "ana", "", "0")
+        AltaUsuario("Diaz", "Luis", "luis", "", "0")
         EnUI(Sub()
                  Dim f = Principal()
                  For Each iUsuario In {1, 2}

@@ -33,8 +33,7 @@ Public Class PrincipalTests
     <Fact>
     Public Sub LoginTakesTheRightPasswordAndRefusesAWrongOneOrAnUnknownUser()
         BaseNueva()
-        Valor("insert into usuarios (apellido, nombre, login, clave, permisoCFG, permisoUsuarios, permisoEquipos, permisoTouchs, permisoLeer, permisoBorrar, permisoFechaHora, permisoReset, permisoInhabilitar, permisoHabilitar, permisoNumerar, permisoFichadas, permisoSerenos, permisoRecorridos, permisoRondas, permisoProcesar) " &
-              "values ('Perez', 'Ana', 'ana', '" & GenerarHashMD5("secreta") & "', '1', '0', '0', '0', '0', '0', '0', '0', '0', '0', '0', '0', '0', '0', '0', '0')")
+        AltaUsuario("Perez", "Ana", "ana", GenerarHashMD5("secreta"), "1")
         EnUI(Sub()
                  Dim f = Principal()
                  Ingresar(f, "ana", "otra")

@@ -98,6 +98,12 @@ Public Module Programa
         End Using
     End Function
 
+    ''' <summary>Adds a user with every permission set to sPermiso, as formUsuarios stores them.</summary>
+    Public Sub AltaUsuario(sApellido As String, sNombre As String, sLogin As String, sClave As String, sPermiso As String)
+        Dim asPermisos As String = "permisoCFG, permisoUsuarios, permisoEquipos, permisoTouchs, permisoLeer, permisoBorrar, permisoFechaHora, permisoReset, permisoInhabilitar, permisoHabilitar, permisoNumerar, permisoFichadas, permisoSerenos, permisoRecorridos, permisoRondas, permisoProcesar"
+        Valor("insert into usuarios (apellido, nombre, login, clave, " & asPermisos & ") values ('" & sApellido & "', '" & sNombre & "', '" & sLogin & "', '" & sClave & "'" & String.Concat(Enumerable.Repeat(", '" & sPermiso & "'", 16)) & ")")
+    End Sub
+
     ''' <summary>Opens the main window as the program does, through My.Forms.</summary>
     Public Function Principal() As FormPrincipal
         Dim f As FormPrincipal = Rugby.My.MyProject.Forms.FormPrincipal
