@@ -116,6 +116,21 @@ Partial Public Class FormPrincipal
         FormRondas.Select()
     End Sub
 
+    Private Sub btnTouch_Click(sender As Object, e As EventArgs) Handles btnTouch.Click
+        FormTouchs.Show()
+        FormTouchs.Select()
+    End Sub
+
+    Private Sub btnRecorridos_Click(sender As Object, e As EventArgs) Handles btnRecorridos.Click
+        FormRecorridos.Show()
+        FormRecorridos.Select()
+    End Sub
+
+    Private Sub btnFichadas_Click(sender As Object, e As EventArgs) Handles btnFichadas.Click
+        FormFichadas.Show()
+        FormFichadas.Select()
+    End Sub
+
     Private Sub btnComunicacion_Click(sender As Object, e As EventArgs) Handles btnComunicacion.Click
         txtComTimeOut.Text = oSistemaCFG.TimeOut
         btnLeer.Enabled = (oUsuarioLogueado.PermisoLeer = "0")

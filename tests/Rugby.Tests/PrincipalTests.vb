@@ -64,11 +64,11 @@ Public Class PrincipalTests
                  Menu(f, f.btnComunicacion)
                  Assert.True(f.panelComunicacion.Visible)
                  Assert.False(f.panelCFG.Visible)
-                 For Each oItem In {f.btnUsuarios, f.btnAuditoria, f.btnRelojes, f.btnSerenos, f.btnRondas}
+                 For Each oItem In {f.btnUsuarios, f.btnAuditoria, f.btnRelojes, f.btnSerenos, f.btnRondas, f.btnTouch, f.btnRecorridos, f.btnFichadas}
                      Menu(f, oItem)
                  Next
                  Dim asAbiertas = Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name).ToList()
-                 Assert.Subset(asAbiertas.ToHashSet(), {"formUsuarios", "FormAuditoria", "frmRegistradores", "FormSerenos", "FormRondas"}.ToHashSet())
+                 Assert.Subset(asAbiertas.ToHashSet(), {"formUsuarios", "FormAuditoria", "frmRegistradores", "FormSerenos", "FormRondas", "FormTouchs", "FormRecorridos", "FormFichadas"}.ToHashSet())
                  Menu(f, f.btnSalir)
                  Assert.False(f.Visible)
                  Cerrar()
