@@ -124,8 +124,6 @@ Namespace DevComponents.DotNetBar
 
     Public Class MarkupLinkClickEventArgs
         Inherits EventArgs
-        Public Property Name As String
-        Public Property HRef As String
     End Class
 
     ''' <summary>An entry of an ExplorerBar: a group, a button or a check box.</summary>
@@ -381,8 +379,6 @@ End Namespace
 Namespace DevComponents.Editors
     Public Enum eDateTimePickerFormat
         [Long]
-        [Short]
-        Time
         Custom
     End Enum
 End Namespace
@@ -413,15 +409,14 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public ReadOnly Property BackgroundStyle As New DevComponents.DotNetBar.ElementStyle
         Public ReadOnly Property ButtonDropDown As New DropDownButton
         Public ReadOnly Property MonthCalendar As New MonthCalendarSettings
+        Private eFormato As DevComponents.Editors.eDateTimePickerFormat
         Public Shadows Property Format As DevComponents.Editors.eDateTimePickerFormat
             Get
-                Return CType(MyBase.Format - 1, DevComponents.Editors.eDateTimePickerFormat)
+                Return eFormato
             End Get
             Set(value As DevComponents.Editors.eDateTimePickerFormat)
-                ' DateTimePickerFormat numbers Long 1, Short 2, Time 4, Custom 8.
-                MyBase.Format = If(value = DevComponents.Editors.eDateTimePickerFormat.Custom, DateTimePickerFormat.Custom,
-                                If(value = DevComponents.Editors.eDateTimePickerFormat.Time, DateTimePickerFormat.Time,
-                                If(value = DevComponents.Editors.eDateTimePickerFormat.Short, DateTimePickerFormat.Short, DateTimePickerFormat.Long)))
+                eFormato = value
+                MyBase.Format = If(value = DevComponents.Editors.eDateTimePickerFormat.Custom, DateTimePickerFormat.Custom, DateTimePickerFormat.Long)
             End Set
         End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
