@@ -82,6 +82,11 @@ Partial Public Class FormPrincipal
         panelComunicacion.Visible = (oPanel Is panelComunicacion)
     End Sub
 
+    Private Sub pAbrir(ByVal oForm As Form)
+        oForm.Show()
+        oForm.Select()
+    End Sub
+
     Private Sub btnParametros_Click(sender As Object, e As EventArgs) Handles btnParametros.Click
         If oUsuarioLogueado.PermisoCFG = "0" Then
             pMostrarCFG()
@@ -92,43 +97,35 @@ Partial Public Class FormPrincipal
     End Sub
 
     Private Sub btnUsuarios_Click(sender As Object, e As EventArgs) Handles btnUsuarios.Click
-        formUsuarios.Show()
-        formUsuarios.Select()
+        pAbrir(formUsuarios)
     End Sub
 
     Private Sub btnAuditoria_Click(sender As Object, e As EventArgs) Handles btnAuditoria.Click
-        FormAuditoria.Show()
-        FormAuditoria.Select()
+        pAbrir(FormAuditoria)
     End Sub
 
     Private Sub btnRelojes_Click(sender As Object, e As EventArgs) Handles btnRelojes.Click
-        frmRegistradores.Show()
-        frmRegistradores.Select()
+        pAbrir(frmRegistradores)
     End Sub
 
     Private Sub btnSerenos_Click(sender As Object, e As EventArgs) Handles btnSerenos.Click
-        FormSerenos.Show()
-        FormSerenos.Select()
+        pAbrir(FormSerenos)
     End Sub
 
     Private Sub btnRondas_Click(sender As Object, e As EventArgs) Handles btnRondas.Click
-        FormRondas.Show()
-        FormRondas.Select()
+        pAbrir(FormRondas)
     End Sub
 
     Private Sub btnTouch_Click(sender As Object, e As EventArgs) Handles btnTouch.Click
-        FormTouchs.Show()
-        FormTouchs.Select()
+        pAbrir(FormTouchs)
     End Sub
 
     Private Sub btnRecorridos_Click(sender As Object, e As EventArgs) Handles btnRecorridos.Click
-        FormRecorridos.Show()
-        FormRecorridos.Select()
+        pAbrir(FormRecorridos)
     End Sub
 
     Private Sub btnFichadas_Click(sender As Object, e As EventArgs) Handles btnFichadas.Click
-        FormFichadas.Show()
-        FormFichadas.Select()
+        pAbrir(FormFichadas)
     End Sub
 
     Private Sub btnComunicacion_Click(sender As Object, e As EventArgs) Handles btnComunicacion.Click

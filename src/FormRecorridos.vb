@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Public Class FormRecorridos
 
     Private Sub FormRecorridos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -159,14 +157,7 @@ Public Class FormRecorridos
 
     ''' <summary>Deletes the checked rows, or the one shown when none is checked.</summary>
     Public Sub pBorrarRecorrido()
-        Dim cmd As New OleDbCommand
-        Dim j As Integer = 0
-        Dim oAudi As New cAuditoria
-        oAudi.Usuario = oUsuarioLogueado.id
-        oAudi.Fecha = Now
-        oAudi.Funcion = "Recorridos"
-        oAudi.Operacion = msgDEL
-        cmd.Connection = oCNX
+        Dim j As Integer
         Dim aFilas As New List(Of ListViewItem)
         If lvRecorridos.CheckedItems.Count > 0 Then
             If MessageBox.Show("Realmente desea eliminar los " & lvRecorridos.CheckedItems.Count & " recorridos marcados?", "Baja de recorridos", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
@@ -175,20 +166,7 @@ Public Class FormRecorridos
             If MessageBox.Show("Realmente desea borrar el recorrido " & oRecorrido.Descripcion, "Confirmacion de borrado", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then Exit Sub
             aFilas.AddRange(lvRecorridos.Items.Cast(Of ListViewItem).Where(Function(i) i.Text = oRecorrido.ID))
         End If
-        Try
-            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
-            For Each oFila As ListViewItem In aFilas
-                cmd.CommandText = "delete from recorridos where idrecorrido = ?"
-                cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("@idrecorrido", oFila.Text)
-                cmd.ExecuteNonQuery()
-                oAudi.Antes = "id: " & oFila.Text & "; Des: " & oFila.SubItems(1).Text
-                fGrabarAuditoria(oAudi, oCNX, "pBorrarRecorrido")
-                j += 1
-            Next
-        Catch ex As OleDbException
-            MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Recorridos", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
+        j = fBorrarFilas(aFilas, "recorridos", "idrecorrido", "Recorridos")
         If j > 0 Then
             MessageBox.Show("Se han eliminado " & j & " recorridos.", "Baja de recorridos", MessageBoxButtons.OK, MessageBoxIcon.Information)
             pCargarLista()

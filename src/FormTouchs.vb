@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Public Class FormTouchs
 
     Private Sub FormTouchs_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -158,14 +156,7 @@ Public Class FormTouchs
 
     ''' <summary>Deletes the checked rows, or the one shown when none is checked.</summary>
     Public Sub pBorrarTouch()
-        Dim cmd As New OleDbCommand
-        Dim j As Integer = 0
-        Dim oAudi As New cAuditoria
-        oAudi.Usuario = oUsuarioLogueado.id
-        oAudi.Fecha = Now
-        oAudi.Funcion = "Puntos de control"
-        oAudi.Operacion = msgDEL
-        cmd.Connection = oCNX
+        Dim j As Integer
         Dim aFilas As New List(Of ListViewItem)
         If lvTouchs.CheckedItems.Count > 0 Then
             If MessageBox.Show("Realmente desea eliminar los " & lvTouchs.CheckedItems.Count & " puntos de control marcados?", "Baja de puntos de control", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
@@ -174,20 +165,7 @@ Public Class FormTouchs
             If MessageBox.Show("Realmente desea borrar el punto de control " & oTouch.Descripcion, "Confirmacion de borrado", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then Exit Sub
             aFilas.AddRange(lvTouchs.Items.Cast(Of ListViewItem).Where(Function(i) i.Text = oTouch.idTouch))
         End If
-        Try
-            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
-            For Each oFila As ListViewItem In aFilas
-                cmd.CommandText = "delete from touchs where idtouch = ?"
-                cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("@idtouch", oFila.Text)
-                cmd.ExecuteNonQuery()
-                oAudi.Antes = "id: " & oFila.Text & "; Des: " & oFila.SubItems(1).Text & "; Touch: " & oFila.SubItems(2).Text
-                fGrabarAuditoria(oAudi, oCNX, "pBorrarTouch")
-                j += 1
-            Next
-        Catch ex As OleDbException
-            MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Touchs", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
+        j = fBorrarFilas(aFilas, "touchs", "idtouch", "Puntos de control")
         If j > 0 Then
             MessageBox.Show("Se han eliminado " & j & " puntos de control.", "Baja de puntos de control", MessageBoxButtons.OK, MessageBoxIcon.Information)
             pCargarLista()
