@@ -34,6 +34,8 @@ Public Class FormRondas
         txtDes.Text = ""
         cbRecorridos.Text = ""
         cbSerenos.Text = ""
+        cbRecorridos.SelectedIndex = -1
+        cbSerenos.SelectedIndex = -1
         txtCom.Text = ""
         txtFre.Text = ""
         txtVec.Text = ""
@@ -531,7 +533,7 @@ Public Class FormRondas
         pInhabilitarControles()
         pHabilitarControles()
         'establece operacion
-        oRecorrido.operacion = 0
+        oRonda.operacion = 0
         pMostrarRonda()
     End Sub
 

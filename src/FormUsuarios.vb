@@ -9,6 +9,7 @@ Public Class formUsuarios
 
         sCriterioBusqueda = "select * from usuarios order by apellido, nombre"
         ebgRondas.Visible = True
+        txtDato.TextBox.MinimumSize = New Size(132, 0)
         cbBuscarPor.Items.Clear()
         cbBuscarPor.Items.Add("Usuario")
         cbBuscarPor.Items.Add("Apellido")
@@ -202,6 +203,7 @@ Public Class formUsuarios
         txtNombre.Text = oUsuario.Nombre
         txtLogin.Text = oUsuario.Login
         txtClave.Text = ""
+        oUsuario.cambioClave = False
         If oUsuario.PermisoBorrar = 1 Then
             chkBorrar.Checked = False
         Else

@@ -10,6 +10,7 @@ Public Class frmRegistradores
     ''' </summary>
     Private Sub frmRegistradores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim I As Integer
+        txtDato.TextBox.MinimumSize = New Size(132, 0)
         cbBuscarPor.Items.Clear()
         cbBuscarPor.Items.Add("Numero")
         cbBuscarPor.Items.Add("Descripcion")

@@ -378,7 +378,7 @@ End Namespace
 
 Namespace DevComponents.Editors
     Public Enum eDateTimePickerFormat
-        [Long]
+        [Short]
         Custom
     End Enum
 End Namespace
@@ -410,13 +410,16 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public ReadOnly Property ButtonDropDown As New DropDownButton
         Public ReadOnly Property MonthCalendar As New MonthCalendarSettings
         Private eFormato As DevComponents.Editors.eDateTimePickerFormat
+        Public Sub New()
+            MyBase.Format = DateTimePickerFormat.Short
+        End Sub
         Public Shadows Property Format As DevComponents.Editors.eDateTimePickerFormat
             Get
                 Return eFormato
             End Get
             Set(value As DevComponents.Editors.eDateTimePickerFormat)
                 eFormato = value
-                MyBase.Format = If(value = DevComponents.Editors.eDateTimePickerFormat.Custom, DateTimePickerFormat.Custom, DateTimePickerFormat.Long)
+                MyBase.Format = If(value = DevComponents.Editors.eDateTimePickerFormat.Custom, DateTimePickerFormat.Custom, DateTimePickerFormat.Short)
             End Set
         End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -74,6 +74,7 @@ Public Class EquiposTests
                  Alta(r, "Porteria Norte", "5", "Rugby USB")
                  Alta(r, "Garita", "7", "Rugby COM")
                  Alta(r, "Porteria Sur", "3", "Rugby USB")
+                 Assert.Equal(132, r.txtDato.TextBox.Width)
                  r.cbBuscarPor.Text = "Numero"
                  r.txtDato.Text = "7"
                  r.btnBuscar.PerformClick()

@@ -95,14 +95,16 @@ Public Class RondasTests
         BaseNueva()
         Valor("insert into serenos (ser_apynom, ser_documento) values ('Gomez, Juan', '1'), ('Acosta, Ana', '2')")
         Valor("insert into recorridos (rec_descripcion, rec_tiempo) values ('Perimetro', 30), ('Deposito', 15)")
+        Valor("insert into rondas (ron_descripcion, ron_sereno, ron_recorrido, ron_comienzo, ron_frecuencia, ron_veces, ron_dias) values ('Tarde', 2, 2, 900, 30, 2, 'L')")
         EnUI(Sub()
                  Dim f = Principal()
                  Ingresar(f, "admin", "")
                  Dim r = Rondas(f)
+                 ' The shown round's watchman and route, picked from the lists after Nuevo.
                  r.btnNuevo.PerformClick()
                  r.txtDes.Text = "Noche"
-                 r.cbSerenos.Text = "Acosta, Ana"
-                 r.cbRecorridos.Text = "Deposito"
+                 r.cbSerenos.SelectedIndex = r.cbSerenos.Items.IndexOf("Acosta, Ana")
+                 r.cbRecorridos.SelectedIndex = r.cbRecorridos.Items.IndexOf("Deposito")
                  r.txtCom.Text = "1320"
                  r.txtFre.Text = "60"
                  r.txtVec.Text = "8"
@@ -111,7 +113,7 @@ Public Class RondasTests
                  r.chkDomingo.Checked = True
                  r.btnGrabar.PerformClick()
                  Esperar()
-                 Assert.Equal("Noche,LID,1320,60,8", Lista(r))
+                 Assert.Equal("Noche,LID,1320,60,8;Tarde,L,900,30,2", Lista(r))
                  r.btnNuevo.PerformClick()
                  Elegir(r.lvRondas, 0)
                  Assert.Equal("Acosta, Ana", r.cbSerenos.Text)
@@ -123,10 +125,10 @@ Public Class RondasTests
                  r.chkSabado.Checked = True
                  r.btnGrabar.PerformClick()
                  Esperar()
-                 Assert.Equal("Noche,LISD,1320,60,6", Lista(r))
+                 Assert.Equal("Noche,LISD,1320,60,6;Tarde,L,900,30,2", Lista(r))
                  r.btnBorrar.PerformClick()
                  Esperar()
-                 Assert.Equal("", Lista(r))
+                 Assert.Equal("Tarde,L,900,30,2", Lista(r))
              End Sub)
         Assert.Equal("Alta,Edicion,Baja", Valor("select string_agg(aud_operacion, ',' order by idauditoria) from auditoria where aud_funcion = 'Rondas'"))
     End Sub
@@ -144,5 +146,22 @@ Public Class RondasTests
                  Assert.Equal("Tarde", r.lvRondas.Items(0).SubItems(1).Text)
              End Sub)
         Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub RecorridosFollowsItsListAfterARoundIsChosen()
+        BaseNueva()
+        Valor("insert into recorridos (rec_descripcion, rec_tiempo) values ('Perimetro', 30), ('Deposito', 15)")
+        Valor("insert into rondas (ron_descripcion, ron_sereno, ron_recorrido, ron_comienzo, ron_frecuencia, ron_veces, ron_dias) values ('Tarde', 1, 1, 900, 30, 2, 'L')")
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "admin", "")
+                 Menu(f, f.btnRecorridos)
+                 Dim rec = Rugby.My.MyProject.Forms.FormRecorridos
+                 Dim r = Rondas(f)
+                 Elegir(r.lvRondas, 0)
+                 Elegir(rec.lvRecorridos, 1)
+                 Assert.Equal("Perimetro", rec.txtDes.Text)
+             End Sub)
     End Sub
 End Class

@@ -124,6 +124,7 @@ Public Class UsuariosTests
                  Alta(u, "Zapata", "Ana", "ana", "c")
                  Alta(u, "Alvarez", "Luis", "luis", "c")
                  Alta(u, "Perez", "Lucia", "lucia", "c")
+                 Assert.Equal(132, u.txtDato.TextBox.Width)
                  u.cbBuscarPor.Text = "Nombre"
                  u.txtDato.Text = "Lu"
                  u.btnBuscar.PerformClick()
@@ -142,5 +143,27 @@ Public Class UsuariosTests
                  Cerrar()
              End Sub)
         Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub ShowingAUserAfterACancelledNewDoesNotChangeItsPassword()
+        BaseNueva()
+        AltaUsuario("Perez", "Ana", "ana", GenerarHashMD5("secreta"), "0")
+        AltaUsuario("Diaz", "Luis", "luis", GenerarHashMD5("clave2"), "0")
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "ana", "secreta")
+                 Dim u = Usuarios(f)
+                 u.btnNuevo.PerformClick()
+                 u.txtClave.Text = "otra"
+                 u.btnCancelar.PerformClick()
+                 Elegir(u.lvUsuarios, 1)
+                 u.tsmEditar.PerformClick()
+                 u.txtNombre.Text = "Ana Maria"
+                 u.btnGrabar.PerformClick()
+                 Esperar()
+             End Sub)
+        Assert.Equal(GenerarHashMD5("secreta"), Valor("select clave from usuarios where login = 'ana'"))
+        Assert.DoesNotContain("clave", CStr(Valor("select aud_despues from auditoria where aud_operacion = 'Edicion'")))
     End Sub
 End Class
