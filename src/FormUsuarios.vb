@@ -32,6 +32,8 @@ Public Class formUsuarios
 
     Private Sub pNuevoUsuario()
         pLimpiarControles()
+        oUsuario.Clave = ""
+        oUsuario.cambioClave = False
         oUsuario.operacion = 1
         pInhabilitarControles()
         pHabilitarControlesEdicion()

@@ -166,4 +166,23 @@ Public Class UsuariosTests
         Assert.Equal(GenerarHashMD5("secreta"), Valor("select clave from usuarios where login = 'ana'"))
         Assert.DoesNotContain("clave", CStr(Valor("select aud_despues from auditoria where aud_operacion = 'Edicion'")))
     End Sub
+
+    <Fact>
+    Public Sub ANewUserSavedWithNoPasswordGetsNoneNotTheShownUsers()
+        BaseNueva()
+        AltaUsuario("Gomez", "Ana", "agomez", GenerarHashMD5("clave1"), "0")
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "agomez", "clave1")
+                 Dim u = Usuarios(f)
+                 Elegir(u.lvUsuarios, 0)
+                 Respuestas.Enqueue(DialogResult.Yes)
+                 Alta(u, "Vega", "Raul", "rvega", "")
+                 Cerrar()
+                 f = Principal()
+                 Ingresar(f, "rvega", "")
+                 Assert.False(f.panelLogin.Visible)
+             End Sub)
+        Assert.Equal("", Valor("select clave from usuarios where login = 'rvega'"))
+    End Sub
 End Class
