@@ -55,10 +55,9 @@ Public Class FormAuditoria
 
 
         If oSistemaCFG.tipoBD = "SQL-Server" Then
-            ' Style 103 reads the text as day/month/year, so the Date-to-string conversion must
-            ' produce that order. Adding one day to the end date with <= takes in the whole last
-            ' day.
-            sSQL = "select * from auditoria where aud_fecha >= convert(datetime,'" & dtiDesde.Value & "', 103) and aud_fecha <= convert(datetime,'" & dtiHasta.Value.AddDays(1) & "', 103) "
+            ' Style 103 reads the text as day/month/year. Taking dates before the day after the end
+            ' date takes in the whole last day.
+            sSQL = "select * from auditoria where aud_fecha >= convert(datetime,'" & Format(dtiDesde.Value, "dd/MM/yyyy") & "', 103) and aud_fecha < convert(datetime,'" & Format(dtiHasta.Value.AddDays(1), "dd/MM/yyyy") & "', 103) "
         Else
             If oSistemaCFG.tipoBD = "PostgreSQL" Then
                 sSQL = "select * from auditoria where aud_fecha >= '" & Format(dtiDesde.Value, "dd/MM/yyyy") & " 00:00:00' " & " and aud_fecha <= '" & Format(dtiHasta.Value, "dd/MM/yyyy") & " 23:59:59'"
@@ -73,9 +72,11 @@ Public Class FormAuditoria
 
 
         If cbUsuario.Text <> "" Then
-            ' Splits the "apellido, nombre" text built in the load query. Text without a comma
-            ' gives no second element for the name.
-            vValor = (cbUsuario.Text).Split(",")
+            ' Splits the "apellido, nombre" text built in the load query at its last comma, as a
+            ' surname may hold one. Text without a comma gives an empty name.
+            Dim iComa As Integer = InStrRev(cbUsuario.Text, ",")
+            vValor = {cbUsuario.Text, ""}
+            If iComa > 0 Then vValor = {Mid(cbUsuario.Text, 1, iComa - 1), Mid(cbUsuario.Text, iComa + 1)}
 
             ' The combo holds only display text, so the ID is looked up again by surname and name,
             ' with quotes doubled.

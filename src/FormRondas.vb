@@ -212,10 +212,15 @@ Public Class FormRondas
         ' Must be built before the form values are copied into oRonda below, or Antes would record
         ' the new values.
         oAud.Antes = "id: " & oRonda.idRonda & "; Des: " & oRonda.Descripcion & "idSer: " & oRonda.idSereno & "; idRec: " & oRonda.idRecorrido & "Com: " & oRonda.Comienzo & "; Fre: " & oRonda.Frecuencia & "Vec: " & oRonda.Veces & "; Dias: " & oRonda.Dias
+        ' CInt below throws on empty or non-numeric text, so such text stops the save here.
+        If Not (IsNumeric(Trim(txtCom.Text)) And IsNumeric(Trim(txtFre.Text)) And IsNumeric(Trim(txtVec.Text))) Then
+            MessageBox.Show("Debe escribir comienzo, frecuencia y veces con numeros.")
+            txtCom.Select()
+            Exit Sub
+        End If
         'cargo los valores de textbox en el objeto actual
         'informacion general
-        oRonda.Descripcion = Trim(txtDes.Text)
-        ' CInt throws on empty or non-numeric text, and nothing here catches it.
+        oRonda.Descripcion = Mid(Trim(txtDes.Text), 1, 40)
         oRonda.Comienzo = CInt(Trim(txtCom.Text))
         oRonda.Frecuencia = CInt(Trim(txtFre.Text))
         oRonda.Veces = CInt(Trim(txtVec.Text))

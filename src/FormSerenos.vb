@@ -310,8 +310,8 @@ Public Class FormSerenos
                                "Baja de Serenos", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = _
                                Windows.Forms.DialogResult.No Then Exit Sub
             ' The upper bound is evaluated once, when the loop starts. Each successful delete
-            ' removes its row, moving the next checked row to index 0, which is why index 0 is
-            ' always read.
+            ' removes its row, and a failed one unchecks it, moving the next checked row to index
+            ' 0, which is why index 0 is always read.
             For i = 0 To lvSerenos.CheckedItems.Count - 1
                 oSereno.idSereno = lvSerenos.CheckedItems(0).Text
                 oSereno.Apynom = lvSerenos.CheckedItems(0).SubItems(1).Text
@@ -326,6 +326,7 @@ Public Class FormSerenos
                     j = j + 1
                 Catch Excep As OleDbException
                     MessageBox.Show("Error = " & Excep.Message, "Rutina Borrar Serenos", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    lvSerenos.CheckedItems(0).Checked = False
                 End Try
             Next
         ElseIf MessageBox.Show("Realmente desea borrar al Sereno  " & oSereno.Apynom, _

@@ -730,6 +730,9 @@ Public Class formUsuarios
         chkBorrar.Checked = False
         chkFechaHora.Checked = False
         chkReset.Checked = False
+        chkInhabilitar.Checked = False
+        chkHabilitar.Checked = False
+        chkNumerar.Checked = False
         chkFichadas.Checked = False
 
         chkSerenos.Checked = False

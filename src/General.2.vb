@@ -159,14 +159,14 @@ Partial Module General
             cmd.Parameters.AddWithValue("@serie", If(Registrador.Serie, ""))
             cmd.Parameters.AddWithValue("@velocidad", Registrador.Velocidad)
             cmd.Parameters.AddWithValue("@archivo", If(Registrador.Archivo, ""))
-            cmd.Parameters.AddWithValue("@modelo", If(oRegistrador.modelo, ""))
+            cmd.Parameters.AddWithValue("@modelo", If(Registrador.modelo, ""))
 
             resultado = cmd.ExecuteNonQuery
             If resultado < 0 And oSistemaCFG.tipoBD = bdPG Then resultado = 0
             If Not resultado < 0 Then
                 cmd.CommandText = "select * from relojes where descripcion =  ?"
                 cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("@descripcion", If(oRegistrador.Descripcion, ""))
+                cmd.Parameters.AddWithValue("@descripcion", If(Registrador.Descripcion, ""))
                 odr = cmd.ExecuteReader
                 While odr.Read
                     resultado = odr.Item("idreloj")

@@ -35,6 +35,7 @@ Partial Module General
             Loop
             reader.Close()
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             MessageBox.Show(ex.Message, "Error en funcion BuscarRonda", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try
@@ -96,13 +97,14 @@ Partial Module General
                 If Not IsDBNull(reader.Item("per_vencimiento2")) Then oPersona.VencimientoVarios = reader.Item("per_vencimiento2")
                 If Not IsDBNull(reader.Item("per_fechanacimiento")) Then oPersona.FechaNacimiento = reader.Item("per_fechanacimiento")
                 If Not IsDBNull(reader.Item("per_direccion")) Then oPersona.Direccion = reader.Item("per_direccion")
-                If Not IsDBNull(reader.Item("per_telefono")) Then oPersona.Direccion = reader.Item("per_telefono")
+                If Not IsDBNull(reader.Item("per_telefono")) Then oPersona.telefono = reader.Item("per_telefono")
                 If Not IsDBNull(reader.Item("per_horasfijas")) Then oPersona.HorasFijas = reader.Item("per_horasfijas")
 
             Loop
             reader.Close()
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             MessageBox.Show(ex.Message, "Error en funcion fBuscarPersonaIdEnroll", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try
@@ -164,12 +166,13 @@ Partial Module General
                 If Not IsDBNull(reader.Item("per_vencimiento2")) Then oPersona.VencimientoVarios = reader.Item("per_vencimiento2")
                 If Not IsDBNull(reader.Item("per_fechanacimiento")) Then oPersona.FechaNacimiento = reader.Item("per_fechanacimiento")
                 If Not IsDBNull(reader.Item("per_direccion")) Then oPersona.Direccion = reader.Item("per_direccion")
-                If Not IsDBNull(reader.Item("per_telefono")) Then oPersona.Direccion = reader.Item("per_telefono")
+                If Not IsDBNull(reader.Item("per_telefono")) Then oPersona.telefono = reader.Item("per_telefono")
                 If Not IsDBNull(reader.Item("per_horasfijas")) Then oPersona.HorasFijas = reader.Item("per_horasfijas")
             Loop
             reader.Close()
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             MessageBox.Show(ex.Message, "Error en funcion fBuscarPersonaIdEnroll", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try

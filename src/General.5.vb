@@ -245,7 +245,7 @@ Partial Module General
                         oRegistracion.FechaSTR = Mid(sFichada, 7, 2) & "/" & Mid(sFichada, cptoPausa, 2) & "/" & Mid(sFichada, cptoAnticipada, 4)
                         oRegistracion.Numero = Mid(sFichada, 1, 5)
                         oRegistracion.Hora = fHoraStrInt(Mid(sFichada, cptoVTarde, 5))
-                        oRegistracion.HoraSTR = fHoraStrInt(Mid(sFichada, cptoVTarde, 5))
+                        oRegistracion.HoraSTR = Mid(sFichada, cptoVTarde, 5)
                         oRegistracion.Registrador = Mid(sFichada, cptoNocturnas, 2)
                         oRegistracion.Estado = "N"
                         oRegistracion.Evento = Mid(sFichada, 27, 2)
@@ -613,7 +613,8 @@ Partial Module General
 
             oDR.Close()
 
-        Catch ex As OleDb.OleDbException
+        Catch ex As Exception
+            If oDR IsNot Nothing Then oDR.Close()
             MessageBox.Show("Error en carga de lista auditoria. Error " & ex.Message & " CMD: " & oCMD.CommandText)
         End Try
 

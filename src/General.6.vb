@@ -397,8 +397,8 @@ Partial Module General
 
                 oItem = New ListViewItem
                 oItem.Text = oDr("idreloj").ToString
-                ' rel_Descripcion is added without a null check, unlike the other loaders.
-                oItem.SubItems.Add(oDr("rel_Descripcion"))
+                ' A null rel_Descripcion is shown as "".
+                oItem.SubItems.Add(oDr("rel_Descripcion").ToString)
 
                 If Funciones.fEsImpar(nCont) Then
                     oItem.BackColor = System.Drawing.Color.LightGray
@@ -414,6 +414,7 @@ Partial Module General
 
         Catch ex As Exception
 
+            If oDr IsNot Nothing Then oDr.Close()
             MessageBox.Show("Se ha producido el error: " & ex.Message & " CMD: " & sComando & _
                             ". Contacte al administrador del sistema o a su proveedor", "Rutina: pCargarListaRegistradoresDwn", _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -529,7 +530,7 @@ Partial Module General
             ' query then splits into the tail of the earlier day, from the reference hour to 1440,
             ' and the start of the punch day, up to the punch hour.
             If sFechaDesdeReferencia < sFecha Then
-                oCmd.CommandText = "select * from fichadas where ((fichada_fecha >= ? and fichada_hora >= " & sHoraDesdeReferencia & " and " & _
+                oCmd.CommandText = "select * from fichadas where ((fichada_fecha = ? and fichada_hora >= " & sHoraDesdeReferencia & " and " & _
                                 " fichada_hora <= 1440 ) or (fichada_fecha = ? and fichada_hora <= " & oFichada.Hora & " and " & _
                                 " fichada_hora >= 0)) and fichada_numero = ? and fichada_idreloj = " & oFichada.idReloj
                 ' OleDb binds "?" placeholders by position, and the parameter names are ignored.

@@ -35,7 +35,7 @@ Partial Module General
         End Try
 
         sTabla = "Serenos"
-        If fControlTabla(sTabla, oCNX) = False Then
+        If fControlTabla(sTabla, fCNX) = False Then
             Try
                 oOLECMD.CommandText = "CREATE TABLE " & sTabla & " (idSereno COUNTER, ser_apynom CHAR(40), ser_documento CHAR(15), ser_telefono CHAR(15), ser_direccion CHAR(60), ser_observacion CHAR(255));"
                 oOLECMD.ExecuteNonQuery()
@@ -102,7 +102,7 @@ Partial Module General
         End If
 
         sTabla = "Recorridos"
-        If fControlTabla(sTabla, oCNX) = False Then
+        If fControlTabla(sTabla, fCNX) = False Then
             Try
                 oOLECMD.CommandText = "CREATE TABLE " & sTabla & " (idRecorrido COUNTER, rec_descripcion CHAR(40), rec_tiempo INT  );"
                 oOLECMD.ExecuteNonQuery()
@@ -113,7 +113,7 @@ Partial Module General
         End If
 
         sTabla = "recorrido_estaciones"
-        If fControlTabla(sTabla, oCNX) = False Then
+        If fControlTabla(sTabla, fCNX) = False Then
             Try
                 oOLECMD.CommandText = "CREATE TABLE " & sTabla & " (idRecorrido LONG, idEstacion LONG,  orden INT, tiempo INT );"
                 oOLECMD.ExecuteNonQuery()
@@ -124,7 +124,7 @@ Partial Module General
         End If
 
         sTabla = "Rondas"
-        If fControlTabla(sTabla, oCNX) = False Then
+        If fControlTabla(sTabla, fCNX) = False Then
             Try
                 oOLECMD.CommandText = "CREATE TABLE " & sTabla & " (idRonda COUNTER, ron_descripcion CHAR(40), ron_sereno LONG, ron_recorrido LONG, ron_comienzo INT, ron_frecuencia INT, ron_veces INT, ron_dias CHAR(7));"
                 oOLECMD.ExecuteNonQuery()
@@ -168,7 +168,7 @@ Partial Module General
             oOLECMD.CommandText = "Select count(*) from " & sTabla
             oOLECMD.Connection = CNX
             If CNX.State = ConnectionState.Closed Then CNX.Open()
-            oOLECMD.ExecuteReader()
+            oOLECMD.ExecuteReader().Close()
         Catch ex As Exception
             fControlTabla = False
         End Try

@@ -451,9 +451,9 @@ Partial Module General
         File = New StreamReader(NombreArchivo)
         While Not File.EndOfStream
             linea = File.ReadLine()
-            ' Only the text between the first and second "=" is kept as the value, so a value that
-            ' itself contains "=" is cut short: for "claveBD=ab=c" the stored password is "ab".
-            campo = Split(linea, "=")
+            ' Only the first "=" separates key and value, so for "claveBD=ab=c" the stored
+            ' password is "ab=c".
+            campo = Split(linea, "=", 2)
             busca = campo(0)
             ' Keys are matched case-sensitively, and only the user and password keys accept both
             ' spellings. Unknown keys and blank lines fall through unused. A key repeated later in

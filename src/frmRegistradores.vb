@@ -504,6 +504,8 @@ Public Class frmRegistradores
                         OleDbCommand1.ExecuteNonQuery()
                     Catch ex As OleDbException
                         MessageBox.Show("Error en la rutina de borrado de registrador. Detalle: " & ex.Message)
+                        ' A row still listed was not deleted, so the loop moves past it.
+                        If I < lvRegistradores.Items.Count AndAlso lvRegistradores.Items(I).Text = oRegistrador.IDRegistrador Then I = I + 1
                     End Try
                 Else
                     I = I + 1
@@ -554,7 +556,7 @@ Public Class frmRegistradores
 
         End If
         pInhabilitarControles()
-
+        pHabilitarControles()
 
     End Sub
 
@@ -624,6 +626,7 @@ Public Class frmRegistradores
 
     Private Sub cmCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmCancelar.Click
         pInhabilitarControles()
+        pHabilitarControles()
         oRegistrador.Operacion = Operacion.Sin_Operacion
     End Sub
 

@@ -59,7 +59,7 @@ Module Funciones
             If iMinutos = 0 Then
                 sHora = "0.00"
             Else
-                Dim iMinutosRedondeados As Integer = iMinutos / 60
+                Dim iMinutosRedondeados As Double = iMinutos / 60
                 Dim iPos As Integer = InStr(iMinutosRedondeados, ".")
                 If iPos > 0 Then
                     sHora1 = Mid(iMinutosRedondeados, 1, iPos - 1)
@@ -1183,7 +1183,6 @@ sin_error:
         Return caracter
     End Function
     Public Function CalcularXOR(ByVal Linea As String) As Char
-        MessageBox.Show("calcular xor " & Linea)
         Dim xorCalculado As Byte
         ' i is a Byte, so a line longer than 256 characters makes the loop bound overflow and
         ' throw. An empty line returns ChrExt(0).

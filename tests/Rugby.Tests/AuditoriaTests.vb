@@ -37,4 +37,28 @@ Public Class AuditoriaTests
              End Sub)
         Assert.Empty(Mensajes)
     End Sub
+
+    <Fact>
+    Public Sub AUserIsFoundByTheCommaBeforeTheNameAndARowThatCannotBeShownIsReported()
+        BaseNueva()
+        AltaUsuario("Diaz, h", "Luis", "luis", "", "0")
+        Valor("insert into auditoria (aud_fecha, aud_idusuario, aud_funcion, aud_antes, aud_despues, aud_operacion) values " &
+              "(now() - interval '3 days', 1, 'Usuarios', null, 'viejo', 'Alta'), (now(), 1, 'Usuarios', '', 'nuevo', 'Alta')")
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "luis", "")
+                 Menu(f, f.btnAuditoria)
+                 Dim a = Rugby.My.MyProject.Forms.FormAuditoria
+                 a.cbUsuario.Text = "Diaz, h, Luis"
+                 a.btnBuscar.PerformClick()
+                 Assert.Equal("Diaz, h, Luis,Usuarios,nuevo", Filas(a))
+                 a.cbUsuario.Text = "Diaz"
+                 a.btnBuscar.PerformClick()
+                 Assert.Equal("", Filas(a))
+                 a.cbUsuario.Text = ""
+                 a.dtiDesde.Value = Now.AddDays(-5)
+                 a.btnBuscar.PerformClick()
+             End Sub)
+        Assert.Equal("Error en carga de lista auditoria.", Left(Mensajes.Single(), 34))
+    End Sub
 End Class

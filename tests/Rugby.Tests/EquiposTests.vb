@@ -65,6 +65,34 @@ Public Class EquiposTests
     End Sub
 
     <Fact>
+    Public Sub ACheckedDeviceThatCannotBeDeletedIsSkippedAndTheCommandsComeBack()
+        BaseNueva()
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "admin", "")
+                 Dim r = Equipos(f)
+                 Alta(r, "Porteria", "5", "Rugby USB")
+                 Alta(r, "Garita", "7", "Rugby COM")
+                 Alta(r, "Deposito", "9", "Rugby USB")
+                 NoBorrar("relojes", "old.descripcion = 'Deposito'")
+                 For Each i As ListViewItem In r.lvRegistradores.Items
+                     i.Checked = True
+                 Next
+                 Respuestas.Enqueue(DialogResult.Yes)
+                 Respuestas.Enqueue(DialogResult.Yes)
+                 r.btnBorrar.PerformClick()
+                 Esperar()
+                 Assert.Equal("Deposito", Lista(r))
+                 Assert.True(r.btnNuevo.Enabled)
+                 r.tsmEditar.PerformClick()
+                 r.cmCancelar.PerformClick()
+                 Assert.True(r.btnNuevo.Enabled)
+             End Sub)
+        Assert.Contains("Error en la rutina de borrado de registrador. Detalle: P0001: en uso", Mensajes)
+        Assert.Equal("Se han eliminado 2 registradores.", Mensajes.Last())
+    End Sub
+
+    <Fact>
     Public Sub SearchesByNumeroOrDescripcionAndSorts()
         BaseNueva()
         EnUI(Sub()

@@ -77,14 +77,15 @@ Public Class PrincipalTests
     End Sub
 
     <Fact>
-    Public Sub AnInfoCfgNamingAccessGetsTheProvidersRefusal()
+    Public Sub AnInfoCfgNamingAccessKeepsItsWholePathAndGetsTheProvidersRefusal()
         BaseNueva()
-        IO.File.WriteAllText(IO.Path.Combine(Carpeta, "info.cfg"), "tipoBD=Access" & vbLf & "BaseDatos=rugby.mdb" & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(Carpeta, "info.cfg"), "tipoBD=Access" & vbLf & "BaseDatos=rugby=2026.mdb" & vbLf)
         EnUI(Sub()
                  Dim f = Principal()
                  Assert.Contains("Sin conexion", f.lblBDActual.Text)
                  Cerrar()
              End Sub)
         Assert.Contains("Microsoft.Jet.OLEDB.4.0", Mensajes(0))
+        Assert.Equal("rugby=2026.mdb", oSistemaCFG.DirBaseDatos)
     End Sub
 End Class

@@ -98,6 +98,12 @@ Public Module Programa
         End Using
     End Function
 
+    ''' <summary>Makes each delete from sTabla of a row that meets sCondicion fail with the error "en uso".</summary>
+    Public Sub NoBorrar(sTabla As String, sCondicion As String)
+        Valor("create function no_borrar() returns trigger language plpgsql as $$ begin raise exception 'en uso'; end $$; " &
+              "create trigger no_borrar before delete on " & sTabla & " for each row when (" & sCondicion & ") execute function no_borrar()")
+    End Sub
+
     ''' <summary>Adds a user with every permission set to sPermiso, as formUsuarios stores them.</summary>
     Public Sub AltaUsuario(sApellido As String, sNombre As String, sLogin As String, sClave As String, sPermiso As String)
         Dim asPermisos As String = "permisoCFG, permisoUsuarios, permisoEquipos, permisoTouchs, permisoLeer, permisoBorrar, permisoFechaHora, permisoReset, permisoInhabilitar, permisoHabilitar, permisoNumerar, permisoFichadas, permisoSerenos, permisoRecorridos, permisoRondas, permisoProcesar"

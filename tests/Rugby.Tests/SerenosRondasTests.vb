@@ -77,6 +77,26 @@ Public Class SerenosTests
              End Sub)
         Assert.Equal("Se han eliminado 2 serenos.", Mensajes.Last())
     End Sub
+
+    <Fact>
+    Public Sub ACheckedWatchmanThatCannotBeDeletedIsSkipped()
+        BaseNueva()
+        Valor("insert into serenos (ser_apynom, ser_documento) values ('Acosta, Ana', '1'), ('Gomez, Juan', '2'), ('Zarate, Luis', '3')")
+        NoBorrar("serenos", "old.ser_documento = '1'")
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "admin", "")
+                 Dim s = Serenos(f)
+                 For Each i As ListViewItem In s.lvSerenos.Items
+                     i.Checked = True
+                 Next
+                 Respuestas.Enqueue(DialogResult.Yes)
+                 s.btnBorrar.PerformClick()
+                 Esperar()
+                 Assert.Equal("Acosta, Ana", Lista(s))
+             End Sub)
+        Assert.Equal({"Error = P0001: en uso", "Se han eliminado 2 serenos."}, Mensajes.Skip(1).ToArray())
+    End Sub
 End Class
 
 Public Class RondasTests
@@ -131,6 +151,25 @@ Public Class RondasTests
                  Assert.Equal("Tarde,L,900,30,2", Lista(r))
              End Sub)
         Assert.Equal("Alta,Edicion,Baja", Valor("select string_agg(aud_operacion, ',' order by idauditoria) from auditoria where aud_funcion = 'Rondas'"))
+    End Sub
+
+    <Fact>
+    Public Sub ARoundWithoutAStartTimeIsRefused()
+        BaseNueva()
+        EnUI(Sub()
+                 Dim f = Principal()
+                 Ingresar(f, "admin", "")
+                 Dim r = Rondas(f)
+                 r.btnNuevo.PerformClick()
+                 r.txtDes.Text = "Noche"
+                 r.txtFre.Text = "60"
+                 r.txtVec.Text = "8"
+                 r.btnGrabar.PerformClick()
+                 Esperar()
+                 Assert.True(r.btnGrabar.Enabled)
+             End Sub)
+        Assert.Equal({"Debe escribir comienzo, frecuencia y veces con numeros."}, Mensajes.ToArray())
+        Assert.Equal(0L, Valor("select count(*) from rondas"))
     End Sub
 
     <Fact>

@@ -168,7 +168,7 @@ Public Class UsuariosTests
     End Sub
 
     <Fact>
-    Public Sub ANewUserSavedWithNoPasswordGetsNoneNotTheShownUsers()
+    Public Sub ANewUserGetsNeitherThePasswordNorThePermissionsOfTheShownUser()
         BaseNueva()
         AltaUsuario("Gomez", "Ana", "agomez", GenerarHashMD5("clave1"), "0")
         EnUI(Sub()
@@ -184,5 +184,6 @@ Public Class UsuariosTests
                  Assert.False(f.panelLogin.Visible)
              End Sub)
         Assert.Equal("", Valor("select clave from usuarios where login = 'rvega'"))
+        Assert.Equal("111", Valor("select permisoInhabilitar || permisoHabilitar || permisoNumerar from usuarios where login = 'rvega'"))
     End Sub
 End Class
