@@ -132,7 +132,7 @@ Partial Public Class FormPrincipal
                 lvResultados.Items.Add("INI A Ok")
             Else
                 lvResultados.Items.Add("INI A Error. Se supero el tiempo de espera.")
-                GoTo fFin
+                GoTo fCerrar
             End If
 
             If Me.cbModelo.Text = "Rugby USB" Then
@@ -195,7 +195,7 @@ Partial Public Class FormPrincipal
                     lvResultados.Items.Add("INI B Ok")
                 Else
                     lvResultados.Items.Add("INI B Error. Se supero el tiempo de espera.")
-                    GoTo fFin
+                    GoTo fCerrar
                 End If
 
                 ' For COM, the last-erase stamp and the record count come from the INI B reply,
@@ -339,8 +339,8 @@ Partial Public Class FormPrincipal
 
             lvResultados.Items.Add("fin de lectura")
             lvResultados.Items.Add(" = Total: " & iCantRegistros & ", Correctas: " & iCantCorrectas & ", Erroneas: " & iCantErroneas)
-' This point is reached after a normal download, a timeout or an empty device. The output file is
-' opened every time, even when asReporte is empty.
+' This point is reached after a normal download, a record timeout or an empty device. The output
+' file is opened every time, even when asReporte is empty.
 fFin:
             Try
                 lvResultados.Items.Add("Escribiendo en BD y Archivo ...")
@@ -430,7 +430,8 @@ fFin:
                 lvResultados = fInterlinearLista(lvResultados, Color.LightYellow)
             End If
 
-' A cancelled erase comes here too, so the port and the log are closed and the read audited.
+' A cancelled erase and an INI A or INI B timeout come here too, so the port and the log are
+' closed and the read audited.
 fCerrar:
             puertoSerie.Close()
 
@@ -453,6 +454,7 @@ fCerrar:
         Catch ex As Exception
             ' Every failure in this block ends here, including CInt on an empty or non-numeric
             ' port speed, timeout or clock number.
+            puertoSerie.Close()
             MessageBox.Show("No existe o no se puede abrir el puerto serie seleccionado", "Error de puerto serie", MessageBoxButtons.OK, MessageBoxIcon.Error)
             lvResultados.Items.Add(" > Error: " & ex.Message)
         End Try
@@ -518,6 +520,7 @@ fCerrar:
             Do While Rpta_serie.Length < 1 And sysTimeOut > 0
                 Application.DoEvents()
             Loop
+            timerTimeOut.Enabled = False
 
             If chkDebug.Checked Then
                 lvResultados.Items.Add(" < " & StrToHex(Rpta_serie))
@@ -538,11 +541,12 @@ fCerrar:
             oAuditoria.Usuario = oUsuarioLogueado.id
             oAuditoria.Funcion = "Comunicacion"
             oAuditoria.Operacion = "Borrar"
-            oAuditoria.Despues = "Eq:  " & oRegistrador.Descripcion & ", Borrado con exito"
+            oAuditoria.Despues = "Eq:  " & oRegistrador.Descripcion & If(Rpta_serie = Chr(&H6), ", Borrado con exito", ", no se pudo borrar")
             oAuditoria.Antes = ""
             oAuditoria.Fecha = Now
             fGrabarAuditoria(oAuditoria, oCNX, "Com-Borrar")
         Catch ex As Exception
+            puertoSerie.Close()
             MessageBox.Show("No existe o no se puede abrir el puerto serie seleccionado", "Error de puerto serie", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -604,6 +608,7 @@ fCerrar:
             Do While Rpta_serie.Length < 1 And sysTimeOut > 0
                 Application.DoEvents()
             Loop
+            timerTimeOut.Enabled = False
 
             If chkDebug.Checked Then
                 lvResultados.Items.Add(" < " & StrToHex(Rpta_serie))
@@ -626,8 +631,9 @@ fCerrar:
             oAuditoria.Despues = "Eq:  " & oRegistrador.Descripcion & ", Fcha enviada: " & dtpComFecha.Value
             oAuditoria.Antes = ""
             oAuditoria.Fecha = Now
-            fGrabarAuditoria(oAuditoria, oCNX, "Com-Leer")
+            fGrabarAuditoria(oAuditoria, oCNX, "Com-FechaHora")
         Catch ex As Exception
+            puertoSerie.Close()
             MessageBox.Show("No existe o no se puede abrir el puerto serie seleccionado", "Error de puerto serie", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

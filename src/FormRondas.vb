@@ -191,7 +191,7 @@ Public Class FormRondas
         pHabilitarControles()
         lvRondas.Select()
         'mostrar la ronda actual
-        If oRonda.operacion = 1 Then
+        If oRonda.operacion > 0 Then
             'selecicono xq automaticamente deslecciona
             pSeleccionarRonda(True)
             pMostrarRonda()
@@ -241,7 +241,7 @@ Public Class FormRondas
         oAud.Despues = "id: " & oRonda.idRonda & "; Des: " & oRonda.Descripcion & "idSer: " & oRonda.idSereno & "; idRec: " & oRonda.idRecorrido & "Com: " & oRonda.Comienzo & "; Fre: " & oRonda.Frecuencia & "Vec: " & oRonda.Veces & "; Dias: " & oRonda.Dias
         ' The check runs after oRonda was already loaded from the form, so an early exit leaves
         ' those values in oRonda but writes nothing.
-        If txtDes.Text.Length <= 0 Then
+        If Trim(txtDes.Text).Length <= 0 Then
             MessageBox.Show("Debe escribir la descripcion de la ronda.")
             txtDes.Select()
             Exit Sub
@@ -333,6 +333,8 @@ Public Class FormRondas
                 oCNX.Open()
             End If
         Catch ex As OleDb.OleDbException
+            MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Rondas", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         itmBorrados = 0
@@ -347,8 +349,8 @@ Public Class FormRondas
             'borro cada ronda chequeada de la BD y de la lista visible
             For i = 0 To lvRondas.CheckedItems.Count - 1
 
-                ' Always index 0: each successful delete removes that row from CheckedItems, which
-                ' moves the next checked row to the front. The For bound is read once, so the loop
+                ' Always index 0: each successful delete removes that row from CheckedItems, and a
+                ' failed one unchecks it, which moves the next checked row to the front. The For bound is read once, so the loop
                 ' runs the original checked count.
                 oRonda.idRonda = lvRondas.CheckedItems.Item(0).Text
                 oRonda.Descripcion = lvRondas.CheckedItems.Item(0).SubItems(1).Text
@@ -370,6 +372,7 @@ Public Class FormRondas
 
                 Catch ex As OleDb.OleDbException
                     MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Rondas", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    lvRondas.CheckedItems.Item(0).Checked = False
                 End Try
 
             Next

@@ -137,8 +137,9 @@ Public Class FormSerenos
         pInhabilitarControles()
         pHabilitarControles()
         lvSerenos.Select()
-        ' A new entry cleared the fields, so the focused row is reloaded and shown again.
-        If oSereno.operacion = 1 Then
+        ' A new entry cleared the fields and an edit changed them, so the focused row is reloaded
+        ' and shown again.
+        If oSereno.operacion > 0 Then
             pSeleccionarSereno(True)
             pMostrarSereno()
         End If
@@ -179,8 +180,8 @@ Public Class FormSerenos
         oAudi.Antes = "id: " & oSereno.idSereno & "; Apynom: " & oSereno.Apynom & "; Doc: " & oSereno.Documento & _
             "; Tel: " & oSereno.telefono & "; Dir: " & oSereno.direccion & "; Obs: " & oSereno.observacion
 
-        oSereno.Apynom = Trim(txtApynom.Text)
-        oSereno.Documento = Trim(txtDoc.Text)
+        oSereno.Apynom = Mid(Trim(txtApynom.Text), 1, 40)
+        oSereno.Documento = Mid(Trim(txtDoc.Text), 1, 15)
         oSereno.telefono = Trim(txtTel.Text)
         oSereno.direccion = Trim(txtDir.Text)
         oSereno.observacion = Trim(txtObs.Text)
@@ -190,13 +191,13 @@ Public Class FormSerenos
             "; Tel: " & oSereno.telefono & "; Dir: " & oSereno.direccion & "; Obs: " & oSereno.observacion
 
         ' An empty name or document stops the save with a message, and nothing is written.
-        If Not txtApynom.Text.Length > 0 Then
+        If Not Trim(txtApynom.Text).Length > 0 Then
             MessageBox.Show("Debe escribir el nombre de la persona.")
             txtApynom.Select()
             Exit Sub
         End If
         If txtApynom.Text.Length > 40 Then txtApynom.Text = Mid(txtApynom.Text, 1, 40)
-        If Not txtDoc.Text.Length > 0 Then
+        If Not Trim(txtDoc.Text).Length > 0 Then
             MessageBox.Show("Debe ingresar el numero de documento.")
             txtDoc.Select()
             Exit Sub
@@ -301,6 +302,8 @@ Public Class FormSerenos
                 oCNX.Open()
             End If
         Catch Excep As OleDbException
+            MessageBox.Show("Error = " & Excep.Message, "Rutina Borrar Serenos", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
         j = 0
         ' Any checked row switches to bulk delete; with none checked, only the record currently

@@ -358,7 +358,8 @@ Public Class formUsuarios
             cmd.Connection = oCNX
             If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         Catch oe As OleDbException
-
+            MessageBox.Show(oe.Message)
+            Exit Sub
         End Try
 
         If lvUsuarios.CheckedIndices.Count > 1 Then
@@ -372,8 +373,8 @@ Public Class formUsuarios
                         MessageBox.Show("No se puede eliminar al usuario " & oUsuarioLogueado.Login & " por que es el usuario logueado", "Baja de usuarios", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Else
                         oUsuario.id = lvUsuarios.CheckedItems.Item(iFila).Text
-                        oUsuario.Nombre = lvUsuarios.CheckedItems.Item(iFila).SubItems(1).Text
-                        oUsuario.Apellido = lvUsuarios.CheckedItems.Item(iFila).SubItems(2).Text
+                        oUsuario.Nombre = lvUsuarios.CheckedItems.Item(iFila).SubItems(2).Text
+                        oUsuario.Apellido = lvUsuarios.CheckedItems.Item(iFila).SubItems(1).Text
                         Try
                             cmd.CommandText = "delete from usuarios where usuario_id = " & oUsuario.id
                             If cmd.ExecuteNonQuery > 0 Then
@@ -654,6 +655,7 @@ Public Class formUsuarios
                     Exit Sub
                 Else
                     MessageBox.Show("Error desconocido", "Alta de usuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End If
             End If
         Else
@@ -670,6 +672,7 @@ Public Class formUsuarios
                     Exit Sub
                 Else
                     MessageBox.Show("No se actualizaron los datos del usuario debido a un error desconocido.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End If
             End If
 

@@ -137,10 +137,10 @@ Partial Module General
         Dim odr As OleDbDataReader
         Dim resultado As Integer = 0
 
-        cmd.Connection = oCNX
+        cmd.Connection = CNX
 
         Try
-            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
+            If CNX.State = ConnectionState.Closed Then CNX.Open()
             cmd.CommandText = "select * from relojes where descripcion = ?"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@descripcion", If(Registrador.Descripcion, ""))
@@ -436,7 +436,7 @@ Partial Module General
             End If
             ocmd.CommandText = "update usuarios set apellido = ?, nombre = ?, login = ?, permisoCFG = '" & Usuario.PermisoCFG & "', permisoUsuarios = '" & Usuario.PermisoUsuarios & "', permisoEquipos = '" & Usuario.PermisoEquipos & " ', permisoTouchs = '" & Usuario.PermisoTouchs & "', permisoLeer = '" & Usuario.PermisoLeer & " ', permisoBorrar = '" & Usuario.PermisoBorrar & "', permisoFechaHora = '" & Usuario.PermisoFechaHora & " ', permisoReset = '" & Usuario.PermisoReset & "', permisoInhabilitar = '" & Usuario.PermisoInhabilitar & " ', permisoHabilitar = '" & Usuario.permisohabilitar & " ', permisoNumerar = '" & Usuario.permisoNumerar & " ', permisoFichadas = '" & Usuario.permisoFichadas & "', permisoSerenos = '" & Usuario.permisoSereno & "', permisoRecorridos = '" & Usuario.permisoRecorridos & "', permisoRondas = '" & Usuario.permisoRondas & "', permisoPRocesar = '" & Usuario.permisoProcesar & "'"
             ocmd.Parameters.Clear()
-            ocmd.Parameters.AddWithValue("@apellido", Usuario.Apellido & " ")
+            ocmd.Parameters.AddWithValue("@apellido", If(Usuario.Apellido, ""))
             ocmd.Parameters.AddWithValue("@nombre", If(Usuario.Nombre, ""))
             ocmd.Parameters.AddWithValue("@login", If(Usuario.Login, ""))
             If Usuario.cambioClave = True Then

@@ -36,6 +36,7 @@ Partial Module General
             reader.Close()
         Catch ex As Exception
             If reader IsNot Nothing Then reader.Close()
+            oRonda.Inicializar()
             MessageBox.Show(ex.Message, "Error en funcion BuscarRonda", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try
@@ -67,8 +68,7 @@ Partial Module General
                 oPersona.IDEnroll = IDEnroll
                 If Not IsDBNull(reader.Item("idpersona")) Then oPersona.IDPersona = reader.Item("idpersona")
                 ' This column is assigned without a DBNull check. A null here raises an exception,
-                ' which the Catch below turns into a message box, and the person is returned with
-                ' only the fields set before it.
+                ' which the Catch below turns into a message box and a person not found.
                 oPersona.Agrupacion1 = reader.Item("per_agrupacion1")
                 If Not IsDBNull(reader.Item("per_agrupacion2")) Then oPersona.Agrupacion2 = reader.Item("per_agrupacion2")
                 If Not IsDBNull(reader.Item("per_agrupacion3")) Then oPersona.Agrupacion3 = reader.Item("per_agrupacion3")
@@ -105,6 +105,7 @@ Partial Module General
 
         Catch ex As Exception
             If reader IsNot Nothing Then reader.Close()
+            oPersona.IDPersona = -1
             MessageBox.Show(ex.Message, "Error en funcion fBuscarPersonaIdEnroll", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try
@@ -173,6 +174,7 @@ Partial Module General
 
         Catch ex As Exception
             If reader IsNot Nothing Then reader.Close()
+            oPersona.IDPersona = -1
             MessageBox.Show(ex.Message, "Error en funcion fBuscarPersonaIdEnroll", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End Try

@@ -8,6 +8,7 @@ Partial Module General
     Public Sub pCargarRegistraciones(sSeleccion As String, bConTouch As Boolean, lvRegistraciones As ListView)
 
         Dim oCMD As New OleDb.OleDbCommand
+        Dim oDr As OleDb.OleDbDataReader
 
         lvRegistraciones.Columns.Clear()
         lvRegistraciones.Columns.Add("id", 40, HorizontalAlignment.Left)
@@ -31,7 +32,6 @@ Partial Module General
             End If
             lvRegistraciones.Items.Clear()
 
-            Dim oDr As OleDb.OleDbDataReader
             Dim bRellenar As Boolean = False
             oDr = oCMD.ExecuteReader
 
@@ -89,6 +89,7 @@ Partial Module General
             oDr.Close()
 
         Catch ex As Exception
+            If oDr IsNot Nothing Then oDr.Close()
             MessageBox.Show(ex.Message)
         End Try
 
@@ -457,6 +458,7 @@ Partial Module General
 
         Dim oJustificacion As New cJustificacion
         Dim oCMD As New OleDb.OleDbCommand
+        Dim oDR As OleDb.OleDbDataReader
 
         Try
             oCMD.Connection = CNX
@@ -470,8 +472,6 @@ Partial Module General
                 oCMD.CommandText = "select * from justificaciones where jus_descripcion = ?"
                 oCMD.Parameters.AddWithValue("@jus_descripcion", sDescripcion)
             End If
-
-            Dim oDR As OleDb.OleDbDataReader
 
             oDR = oCMD.ExecuteReader
 
@@ -490,6 +490,7 @@ Partial Module General
             oDR.Close()
 
         Catch ex As Exception
+            If oDR IsNot Nothing Then oDR.Close()
             MessageBox.Show("Error: " & ex.Message, "Error en la funcion fBuscarJustificacion", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 

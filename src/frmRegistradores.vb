@@ -468,7 +468,8 @@ Public Class frmRegistradores
             ' it.
             If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         Catch ex As OleDbException
-
+            MessageBox.Show("Error en la rutina de borrado de registrador. Detalle: " & ex.Message)
+            Exit Sub
         End Try
         ' Only two or more checked rows use the bulk path. With zero or one checked, the device
         ' deleted is the one loaded in oRegistrador, meaning the selected row, whatever is

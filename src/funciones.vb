@@ -1191,7 +1191,7 @@ sin_error:
         Next
         Return ChrExt(xorCalculado)
     End Function
-    Public Function escribirArchivo(ByVal sArchivo As String, ByVal sLinea As String, ByVal bAppend As Boolean, ByVal sResultado As String) As Boolean
+    Public Function escribirArchivo(ByVal sArchivo As String, ByVal sLinea As String, ByVal bAppend As Boolean, ByRef sResultado As String) As Boolean
         Dim bRES As Boolean = False
         Try
             If My.Computer.FileSystem.FileExists(sArchivo) Then
@@ -1247,7 +1247,7 @@ sin_error:
                 ' Only events 30 and 31 are accepted.
                 If CInt(sEvento) <> 30 And CInt(sEvento) <> 31 Then sResultado = sResultado & "evento invalido. " : bRes = False
             Catch ex As Exception
-                sResultado = sResultado & "hora invalido. " : bRes = False
+                sResultado = sResultado & "evento invalido. " : bRes = False
             End Try
         End If
         Return bRes
