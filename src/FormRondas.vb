@@ -350,8 +350,8 @@ Public Class FormRondas
             For i = 0 To lvRondas.CheckedItems.Count - 1
 
                 ' Always index 0: each successful delete removes that row from CheckedItems, and a
-                ' failed one unchecks it, which moves the next checked row to the front. The For bound is read once, so the loop
-                ' runs the original checked count.
+                ' failed one unchecks it, which moves the next checked row to the front. The For
+                ' bound is read once, so the loop runs the original checked count.
                 oRonda.idRonda = lvRondas.CheckedItems.Item(0).Text
                 oRonda.Descripcion = lvRondas.CheckedItems.Item(0).SubItems(1).Text
 
