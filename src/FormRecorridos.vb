@@ -132,7 +132,7 @@ Public Class FormRecorridos
         If oRecorrido.operacion = "A" Then
             oAudi.Operacion = msgNEW
             oAudi.Antes = ""
-            iResultado = fAltaRecorrodo(oCNX, oRecorrido)
+            iResultado = fAltaRecorrido(oCNX, oRecorrido)
         ElseIf oRecorrido.operacion = "M" Then
             oAudi.Operacion = msgEDIT
             iResultado = fEditarRecorrido(oCNX, oRecorrido)

@@ -93,8 +93,8 @@ Partial Class FormRondas
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.ctsmTodos = New System.Windows.Forms.ToolStripMenuItem()
         Me.ctsmNinguno = New System.Windows.Forms.ToolStripMenuItem()
-        Me.LabelX6 = New DevComponents.DotNetBar.LabelX()
-        Me.LabelX7 = New DevComponents.DotNetBar.LabelX()
+        Me.lblDias = New DevComponents.DotNetBar.LabelX()
+        Me.lblComienzo = New DevComponents.DotNetBar.LabelX()
         Me.LabelX10 = New DevComponents.DotNetBar.LabelX()
         Me.LabelX11 = New DevComponents.DotNetBar.LabelX()
         Me.Panel3.SuspendLayout()
@@ -455,8 +455,8 @@ Partial Class FormRondas
         Me.panelRegistros.BackColor = System.Drawing.SystemColors.Control
         Me.panelRegistros.Controls.Add(Me.LabelX11)
         Me.panelRegistros.Controls.Add(Me.LabelX10)
-        Me.panelRegistros.Controls.Add(Me.LabelX7)
-        Me.panelRegistros.Controls.Add(Me.LabelX6)
+        Me.panelRegistros.Controls.Add(Me.lblComienzo)
+        Me.panelRegistros.Controls.Add(Me.lblDias)
         Me.panelRegistros.Controls.Add(Me.lblDescripcion)
         Me.panelRegistros.Controls.Add(Me.lblID)
         Me.panelRegistros.Controls.Add(Me.lvRondas)
@@ -731,33 +731,33 @@ Partial Class FormRondas
         Me.ctsmNinguno.Size = New System.Drawing.Size(135, 24)
         Me.ctsmNinguno.Text = "Ninguna"
         '
-        'LabelX6
+        'lblDias
         '
-        Me.LabelX6.AutoSize = True
-        Me.LabelX6.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelX6.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelX6.ForeColor = System.Drawing.Color.DarkRed
-        Me.LabelX6.Location = New System.Drawing.Point(284, 29)
-        Me.LabelX6.Margin = New System.Windows.Forms.Padding(4)
-        Me.LabelX6.Name = "LabelX6"
-        Me.LabelX6.Size = New System.Drawing.Size(34, 19)
-        Me.LabelX6.TabIndex = 5
-        Me.LabelX6.Text = "Dias"
-        Me.LabelX6.TextAlignment = System.Drawing.StringAlignment.Far
+        Me.lblDias.AutoSize = True
+        Me.lblDias.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.lblDias.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDias.ForeColor = System.Drawing.Color.DarkRed
+        Me.lblDias.Location = New System.Drawing.Point(284, 29)
+        Me.lblDias.Margin = New System.Windows.Forms.Padding(4)
+        Me.lblDias.Name = "lblDias"
+        Me.lblDias.Size = New System.Drawing.Size(34, 19)
+        Me.lblDias.TabIndex = 5
+        Me.lblDias.Text = "Dias"
+        Me.lblDias.TextAlignment = System.Drawing.StringAlignment.Far
         '
-        'LabelX7
+        'lblComienzo
         '
-        Me.LabelX7.AutoSize = True
-        Me.LabelX7.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LabelX7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelX7.ForeColor = System.Drawing.Color.DarkRed
-        Me.LabelX7.Location = New System.Drawing.Point(364, 29)
-        Me.LabelX7.Margin = New System.Windows.Forms.Padding(4)
-        Me.LabelX7.Name = "LabelX7"
-        Me.LabelX7.Size = New System.Drawing.Size(35, 19)
-        Me.LabelX7.TabIndex = 6
-        Me.LabelX7.Text = "Com"
-        Me.LabelX7.TextAlignment = System.Drawing.StringAlignment.Far
+        Me.lblComienzo.AutoSize = True
+        Me.lblComienzo.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.lblComienzo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblComienzo.ForeColor = System.Drawing.Color.DarkRed
+        Me.lblComienzo.Location = New System.Drawing.Point(364, 29)
+        Me.lblComienzo.Margin = New System.Windows.Forms.Padding(4)
+        Me.lblComienzo.Name = "lblComienzo"
+        Me.lblComienzo.Size = New System.Drawing.Size(35, 19)
+        Me.lblComienzo.TabIndex = 6
+        Me.lblComienzo.Text = "Com"
+        Me.lblComienzo.TextAlignment = System.Drawing.StringAlignment.Far
         '
         'LabelX10
         '
@@ -889,7 +889,7 @@ Partial Class FormRondas
     Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX10 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblComienzo As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblDias As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX11 As DevComponents.DotNetBar.LabelX
 End Class

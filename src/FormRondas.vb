@@ -563,7 +563,7 @@ Public Class FormRondas
         pMostrarRonda()
     End Sub
 
-    Private Sub LabelX6_Click(sender As Object, e As EventArgs) Handles LabelX6.Click
+    Private Sub lblDias_Click(sender As Object, e As EventArgs) Handles lblDias.Click
         ' ron_dias holds the day letters, so the order is alphabetical, not by weekday: "J" comes
         ' before "LM".
         pCargarRondas("select * from rondas order by ron_dias", lvRondas)
@@ -571,8 +571,7 @@ Public Class FormRondas
         pMostrarRonda()
     End Sub
 
-    Private Sub LabelX7_Click(sender As Object, e As EventArgs) Handles LabelX7.Click
-        ' This is the "Com" header, so it sorts by start.
+    Private Sub lblComienzo_Click(sender As Object, e As EventArgs) Handles lblComienzo.Click
         pCargarRondas("select * from rondas order by ron_comienzo", lvRondas)
         pSeleccionarRonda(False)
         pMostrarRonda()

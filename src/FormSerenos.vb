@@ -6,7 +6,7 @@ Public Class FormSerenos
     ''' Runs once on open: fills the list by name, shows the focused row and sets the buttons the
     ''' user's permission allows.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormSerenos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pCargarSerenos("select * from serenos order by ser_apynom", lvSerenos)
         lvSerenos = fInterlinearLista(lvSerenos, Color.LightGray)
         If lvSerenos.Items.Count > 0 Then

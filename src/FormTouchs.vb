@@ -10,7 +10,7 @@ Public Class FormTouchs
     End Sub
 
     Private Sub pCargarLista()
-        pCargartouchs("select * from touchs order by descripcion", lvTouchs)
+        pCargarTouchs("select * from touchs order by descripcion", lvTouchs)
         lvTouchs = fInterlinearLista(lvTouchs, Color.LightGray)
     End Sub
 
@@ -134,7 +134,7 @@ Public Class FormTouchs
             iResultado = fAltaTouch(oCNX, oTouch)
         ElseIf oTouch.Operacion = tEDIT Then
             oAudi.Operacion = msgEDIT
-            iResultado = fEditartouch(oCNX, oTouch)
+            iResultado = fEditarTouch(oCNX, oTouch)
         Else
             Exit Sub
         End If

@@ -31,7 +31,7 @@ Partial Class formUsuarios
         Me.btnSalir = New System.Windows.Forms.Button()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.lblLstLogin = New System.Windows.Forms.Label()
-        Me.lblLstNobre = New System.Windows.Forms.Label()
+        Me.lblLstNombre = New System.Windows.Forms.Label()
         Me.lblLstApellido = New System.Windows.Forms.Label()
         Me.lblLstID = New System.Windows.Forms.Label()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
@@ -44,8 +44,8 @@ Partial Class formUsuarios
         Me.ToolStripLabel8 = New System.Windows.Forms.ToolStripLabel()
         Me.lvUsuarios = New DevComponents.DotNetBar.Controls.ListViewEx()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.NuevoUsuarioToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BorrarUsuarioToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmTodos = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmNinguno = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
         Me.cmNuevo = New System.Windows.Forms.ToolStripMenuItem()
         Me.cmBaja = New System.Windows.Forms.ToolStripMenuItem()
@@ -103,7 +103,7 @@ Partial Class formUsuarios
         Me.SeleccionarTodosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SeleccionarNingunoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.SallirToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SalirToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.ToolStrip1.SuspendLayout()
@@ -193,7 +193,7 @@ Partial Class formUsuarios
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.lblLstLogin)
-        Me.Panel2.Controls.Add(Me.lblLstNobre)
+        Me.Panel2.Controls.Add(Me.lblLstNombre)
         Me.Panel2.Controls.Add(Me.lblLstApellido)
         Me.Panel2.Controls.Add(Me.lblLstID)
         Me.Panel2.Controls.Add(Me.ToolStrip1)
@@ -214,15 +214,15 @@ Partial Class formUsuarios
         Me.lblLstLogin.TabIndex = 5
         Me.lblLstLogin.Text = "Login"
         '
-        'lblLstNobre
+        'lblLstNombre
         '
-        Me.lblLstNobre.AutoSize = True
-        Me.lblLstNobre.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
-        Me.lblLstNobre.Location = New System.Drawing.Point(230, 39)
-        Me.lblLstNobre.Name = "lblLstNobre"
-        Me.lblLstNobre.Size = New System.Drawing.Size(58, 17)
-        Me.lblLstNobre.TabIndex = 4
-        Me.lblLstNobre.Text = "Nombre"
+        Me.lblLstNombre.AutoSize = True
+        Me.lblLstNombre.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.lblLstNombre.Location = New System.Drawing.Point(230, 39)
+        Me.lblLstNombre.Name = "lblLstNombre"
+        Me.lblLstNombre.Size = New System.Drawing.Size(58, 17)
+        Me.lblLstNombre.TabIndex = 4
+        Me.lblLstNombre.Text = "Nombre"
         '
         'lblLstApellido
         '
@@ -326,21 +326,21 @@ Partial Class formUsuarios
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NuevoUsuarioToolStripMenuItem, Me.BorrarUsuarioToolStripMenuItem, Me.ToolStripMenuItem3, Me.cmNuevo, Me.cmBaja, Me.cmEditar, Me.CancelarToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmTodos, Me.cmNinguno, Me.ToolStripMenuItem3, Me.cmNuevo, Me.cmBaja, Me.cmEditar, Me.CancelarToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(136, 154)
         '
-        'NuevoUsuarioToolStripMenuItem
+        'cmTodos
         '
-        Me.NuevoUsuarioToolStripMenuItem.Name = "NuevoUsuarioToolStripMenuItem"
-        Me.NuevoUsuarioToolStripMenuItem.Size = New System.Drawing.Size(135, 24)
-        Me.NuevoUsuarioToolStripMenuItem.Text = "Todos"
+        Me.cmTodos.Name = "cmTodos"
+        Me.cmTodos.Size = New System.Drawing.Size(135, 24)
+        Me.cmTodos.Text = "Todos"
         '
-        'BorrarUsuarioToolStripMenuItem
+        'cmNinguno
         '
-        Me.BorrarUsuarioToolStripMenuItem.Name = "BorrarUsuarioToolStripMenuItem"
-        Me.BorrarUsuarioToolStripMenuItem.Size = New System.Drawing.Size(135, 24)
-        Me.BorrarUsuarioToolStripMenuItem.Text = "Ninguno"
+        Me.cmNinguno.Name = "cmNinguno"
+        Me.cmNinguno.Size = New System.Drawing.Size(135, 24)
+        Me.cmNinguno.Text = "Ninguno"
         '
         'ToolStripMenuItem3
         '
@@ -844,7 +844,7 @@ Partial Class formUsuarios
         '
         'AccionesToolStripMenuItem
         '
-        Me.AccionesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmNuevo, Me.tsmBaja, Me.tsmEditar, Me.tsmGrabar, Me.ToolStripMenuItem1, Me.SeleccionarTodosToolStripMenuItem, Me.SeleccionarNingunoToolStripMenuItem, Me.ToolStripMenuItem2, Me.SallirToolStripMenuItem})
+        Me.AccionesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmNuevo, Me.tsmBaja, Me.tsmEditar, Me.tsmGrabar, Me.ToolStripMenuItem1, Me.SeleccionarTodosToolStripMenuItem, Me.SeleccionarNingunoToolStripMenuItem, Me.ToolStripMenuItem2, Me.SalirToolStripMenuItem})
         Me.AccionesToolStripMenuItem.Name = "AccionesToolStripMenuItem"
         Me.AccionesToolStripMenuItem.Size = New System.Drawing.Size(58, 24)
         Me.AccionesToolStripMenuItem.Text = "Menu"
@@ -899,11 +899,11 @@ Partial Class formUsuarios
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
         Me.ToolStripMenuItem2.Size = New System.Drawing.Size(158, 6)
         '
-        'SallirToolStripMenuItem
+        'SalirToolStripMenuItem
         '
-        Me.SallirToolStripMenuItem.Name = "SallirToolStripMenuItem"
-        Me.SallirToolStripMenuItem.Size = New System.Drawing.Size(161, 26)
-        Me.SallirToolStripMenuItem.Text = "Sallir"
+        Me.SalirToolStripMenuItem.Name = "SalirToolStripMenuItem"
+        Me.SalirToolStripMenuItem.Size = New System.Drawing.Size(161, 26)
+        Me.SalirToolStripMenuItem.Text = "Sallir"
         '
         'formUsuarios
         '
@@ -974,10 +974,10 @@ Partial Class formUsuarios
     Friend WithEvents SeleccionarTodosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SeleccionarNingunoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents SallirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents NuevoUsuarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BorrarUsuarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmTodos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmNinguno As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents cmNuevo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cmBaja As System.Windows.Forms.ToolStripMenuItem
@@ -1013,7 +1013,7 @@ Partial Class formUsuarios
     Friend WithEvents btnBorrar As System.Windows.Forms.Button
     Friend WithEvents btnSalir As System.Windows.Forms.Button
     Friend WithEvents lblLstLogin As System.Windows.Forms.Label
-    Friend WithEvents lblLstNobre As System.Windows.Forms.Label
+    Friend WithEvents lblLstNombre As System.Windows.Forms.Label
     Friend WithEvents lblLstApellido As System.Windows.Forms.Label
     Friend WithEvents lblLstID As System.Windows.Forms.Label
     Friend WithEvents chkHabilitar As DevComponents.DotNetBar.CheckBoxItem

@@ -26,7 +26,7 @@ Public Class formUsuarios
 
     End Sub
 
-    Private Sub AltaDeUsuarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles tsmNuevo.Click
+    Private Sub tsmNuevo_Click(sender As Object, e As EventArgs) Handles tsmNuevo.Click
         pNuevoUsuario()
     End Sub
 
@@ -257,7 +257,7 @@ Public Class formUsuarios
             chkUsuarios.Checked = True
         End If
 
-        If oUsuario.permisohabilitar = 1 Then
+        If oUsuario.permisoHabilitar = 1 Then
             chkHabilitar.Checked = False
         Else
             chkHabilitar.Checked = True
@@ -294,11 +294,11 @@ Public Class formUsuarios
 
     End Sub
 
-    Private Sub NuevoUsuarioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles cmNuevo.Click
+    Private Sub cmNuevo_Click(sender As Object, e As EventArgs) Handles cmNuevo.Click
         pNuevoUsuario()
     End Sub
 
-    Private Sub EditarUsuarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles cmEditar.Click
+    Private Sub cmEditar_Click(sender As Object, e As EventArgs) Handles cmEditar.Click
         pEditarUsuario()
     End Sub
 
@@ -442,12 +442,12 @@ Public Class formUsuarios
         End If
     End Sub
 
-    Private Sub BajaDeUsuarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles tsmBaja.Click
+    Private Sub tsmBaja_Click(sender As Object, e As EventArgs) Handles tsmBaja.Click
         pBorrar()
 
     End Sub
 
-    Private Sub BorrarUsuarioToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles cmBaja.Click
+    Private Sub cmBaja_Click(sender As Object, e As EventArgs) Handles cmBaja.Click
         pBorrarUsuario()
         pCargarListaUsuarios("select * from usuarios order by usuario_login", lvUsuarios)
         pSeleccionarUsuario(True)
@@ -466,7 +466,7 @@ Public Class formUsuarios
                             oUsuario.Login & ", CFG: " & oUsuario.PermisoCFG & ", Usu: " & oUsuario.PermisoUsuarios & ", Equip: " & _
                             oUsuario.PermisoEquipos & ", Tou: " & oUsuario.PermisoTouchs & ", Leer: " & oUsuario.PermisoLeer & ", Borrar: " & _
                             oUsuario.PermisoBorrar & ", FH: " & oUsuario.PermisoFechaHora & ", Rst: " & oUsuario.PermisoReset & ", inhT: " & _
-                            oUsuario.PermisoInhabilitar & ", Hab: " & oUsuario.permisohabilitar & ", Num: " & oUsuario.permisoNumerar & _
+                            oUsuario.PermisoInhabilitar & ", Hab: " & oUsuario.permisoHabilitar & ", Num: " & oUsuario.permisoNumerar & _
                             ", Fich: " & oUsuario.permisoFichadas & ", Ser: " & oUsuario.permisoSereno & ", Rec: " & oUsuario.permisoRecorridos & _
                             ", Ron: " & oUsuario.permisoRondas & ", Proc: " & oUsuario.permisoProcesar
         If oUsuario.operacion = 0 Then
@@ -593,9 +593,9 @@ Public Class formUsuarios
         End If
 
         If chkHabilitar.Checked Then
-            oUsuario.permisohabilitar = 0        'false es permiso denegado, true accede sin restricciones
+            oUsuario.permisoHabilitar = 0        'false es permiso denegado, true accede sin restricciones
         Else
-            oUsuario.permisohabilitar = 1        'false es permiso denegado, true accede sin restricciones
+            oUsuario.permisoHabilitar = 1        'false es permiso denegado, true accede sin restricciones
         End If
 
         If chkNumerar.Checked Then
@@ -637,7 +637,7 @@ Public Class formUsuarios
                             oUsuario.Login & ", CFG: " & oUsuario.PermisoCFG & ", Usu: " & oUsuario.PermisoUsuarios & ", Equip: " & _
                             oUsuario.PermisoEquipos & ", Tou: " & oUsuario.PermisoTouchs & ", Leer: " & oUsuario.PermisoLeer & ", Borrar: " & _
                             oUsuario.PermisoBorrar & ", FH: " & oUsuario.PermisoFechaHora & ", Rst: " & oUsuario.PermisoReset & ", inhT: " & _
-                            oUsuario.PermisoInhabilitar & ", Hab: " & oUsuario.permisohabilitar & ", Num: " & oUsuario.permisoNumerar & _
+                            oUsuario.PermisoInhabilitar & ", Hab: " & oUsuario.permisoHabilitar & ", Num: " & oUsuario.permisoNumerar & _
                             ", Fich: " & oUsuario.permisoFichadas & ", Ser: " & oUsuario.permisoSereno & ", Rec: " & oUsuario.permisoRecorridos & _
                             ", Ron: " & oUsuario.permisoRondas & ", Proc: " & oUsuario.permisoProcesar
 
@@ -660,7 +660,7 @@ Public Class formUsuarios
             End If
         Else
             oAuditoria.Operacion = "Edicion"
-            idTmp = fEditarUSuario(oCNX, oUsuario)
+            idTmp = fEditarUsuario(oCNX, oUsuario)
 
             If idTmp = 0 Then
                 MessageBox.Show("Se ha actualizado al usuario con exito.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -751,7 +751,7 @@ Public Class formUsuarios
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles tsmEditar.Click
+    Private Sub tsmEditar_Click(sender As Object, e As EventArgs) Handles tsmEditar.Click
         pEditarUsuario()
     End Sub
 
@@ -777,14 +777,14 @@ Public Class formUsuarios
         Next
     End Sub
 
-    Private Sub NuevoUsuarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuevoUsuarioToolStripMenuItem.Click
+    Private Sub cmTodos_Click(sender As Object, e As EventArgs) Handles cmTodos.Click
         Dim i As Integer
         For i = 0 To lvUsuarios.Items.Count - 1
             lvUsuarios.Items.Item(i).Checked = True
         Next
     End Sub
 
-    Private Sub BorrarUsuarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BorrarUsuarioToolStripMenuItem.Click
+    Private Sub cmNinguno_Click(sender As Object, e As EventArgs) Handles cmNinguno.Click
         Dim i As Integer
         For i = 0 To lvUsuarios.Items.Count - 1
             lvUsuarios.Items.Item(i).Checked = False
@@ -846,7 +846,7 @@ Public Class formUsuarios
         Me.Close()
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles tsmGrabar.Click
+    Private Sub tsmGrabar_Click(sender As Object, e As EventArgs) Handles tsmGrabar.Click
         pGrabarUsuario()
     End Sub
 
@@ -926,11 +926,11 @@ Public Class formUsuarios
         oUsuario.cambioClave = True
     End Sub
 
-    Private Sub chkUsuarios_Click(sender As Object, e As EventArgs) Handles chkCFG.Click
+    Private Sub chkCFG_Click(sender As Object, e As EventArgs) Handles chkCFG.Click
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chkMantenimiento_Click(sender As Object, e As EventArgs) Handles chkUsuarios.Click
+    Private Sub chkUsuarios_Click(sender As Object, e As EventArgs) Handles chkUsuarios.Click
         oUsuario.cambio = True
     End Sub
 
@@ -938,27 +938,27 @@ Public Class formUsuarios
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chkUpload_Click(sender As Object, e As EventArgs) Handles chkReset.Click
+    Private Sub chkReset_Click(sender As Object, e As EventArgs) Handles chkReset.Click
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chkDownload_Click(sender As Object, e As EventArgs) Handles chkFechaHora.Click
+    Private Sub chkFechaHora_Click(sender As Object, e As EventArgs) Handles chkFechaHora.Click
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chkRegistradores_Click(sender As Object, e As EventArgs) Handles chkLeer.Click
+    Private Sub chkLeer_Click(sender As Object, e As EventArgs) Handles chkLeer.Click
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chktouchs_Click(sender As Object, e As EventArgs) Handles chkTouchs.Click
+    Private Sub chkTouchs_Click(sender As Object, e As EventArgs) Handles chkTouchs.Click
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chkCfgComunicacion_Click(sender As Object, e As EventArgs) Handles chkEquipos.Click
+    Private Sub chkEquipos_Click(sender As Object, e As EventArgs) Handles chkEquipos.Click
         oUsuario.cambio = True
     End Sub
 
-    Private Sub chkRegistros_Click(sender As Object, e As EventArgs) Handles chkBorrar.Click
+    Private Sub chkBorrar_Click(sender As Object, e As EventArgs) Handles chkBorrar.Click
         oUsuario.cambio = True
     End Sub
 
@@ -1000,7 +1000,7 @@ Public Class formUsuarios
 
     End Sub
 
-    Private Sub lblLstNobre_Click(sender As Object, e As EventArgs) Handles lblLstNobre.Click
+    Private Sub lblLstNombre_Click(sender As Object, e As EventArgs) Handles lblLstNombre.Click
         Dim sCriterio As String = ""
 
         sCriterio = "select * from usuarios "
@@ -1041,7 +1041,7 @@ Public Class formUsuarios
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Hand
     End Sub
 
-    Private Sub lblLstNombre_MouseMove(sender As Object, e As EventArgs) Handles lblLstNobre.MouseMove
+    Private Sub lblLstNombre_MouseMove(sender As Object, e As EventArgs) Handles lblLstNombre.MouseMove
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Hand
 
     End Sub

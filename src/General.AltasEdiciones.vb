@@ -229,7 +229,7 @@ Partial Module General
                                     oNovedad.Justificacion & ", ?, ?, ?)"
                 pFijarParametros(ocmd, oNovedad.Descripcion, oNovedad.Desde, oNovedad.Hasta, _
                                  oNovedad.DesdeStr, oNovedad.HastaStr, oNovedad.Tipo, oNovedad.Afecta, _
-                                 oNovedad.FeriadoPagaNormales, oNovedad.FeriadoPagaExtras, oNovedad.FeraidoCruzaDia)
+                                 oNovedad.FeriadoPagaNormales, oNovedad.FeriadoPagaExtras, oNovedad.FeriadoCruzaDia)
                 ocmd.ExecuteNonQuery()
                 iRes = 0
 
@@ -284,7 +284,7 @@ Partial Module General
                 ' reverse of the insert.
                 pFijarParametros(ocmd, oNovedad.Descripcion, oNovedad.Desde, oNovedad.Hasta, _
                                  oNovedad.DesdeStr, oNovedad.HastaStr, oNovedad.Tipo, oNovedad.Afecta, _
-                                 oNovedad.FeriadoPagaExtras, oNovedad.FeriadoPagaNormales, oNovedad.FeraidoCruzaDia)
+                                 oNovedad.FeriadoPagaExtras, oNovedad.FeriadoPagaNormales, oNovedad.FeriadoCruzaDia)
                 ocmd.ExecuteNonQuery()
                 iRes = 0
             End If
@@ -350,7 +350,7 @@ Partial Module General
         Return iRes
     End Function
 
-    Function fEditartouch(ByVal CNX As OleDbConnection, ByVal touch As cTouch) As Integer
+    Function fEditarTouch(ByVal CNX As OleDbConnection, ByVal touch As cTouch) As Integer
         Dim ocmd As New OleDbCommand
         Dim oReader As OleDbDataReader
         Dim bAlta As Boolean
@@ -526,7 +526,7 @@ Partial Module General
     End Function
 
 
-    Function fAltaRecorrodo(ByVal CNX As OleDbConnection, ByVal recorrido As cRecorrido) As Integer
+    Function fAltaRecorrido(ByVal CNX As OleDbConnection, ByVal recorrido As cRecorrido) As Integer
         Dim ocmd As New OleDbCommand
         Dim oReader As OleDbDataReader
         Dim bAlta As Boolean

@@ -98,7 +98,7 @@ Partial Module General
     ''' <summary>
     ''' The query in sSeleccion must return idTouch, descripcion and numero.
     ''' </summary>
-    Public Sub pCargartouchs(sSeleccion As String, lvTouchs As ListView)
+    Public Sub pCargarTouchs(sSeleccion As String, lvTouchs As ListView)
 
 
         Dim oCMD As New OleDb.OleDbCommand

@@ -176,7 +176,7 @@ Partial Module General
             Return resultado
 
         Catch ex As OleDbException
-            resultado = GENERAL.eDESCONOCIDO
+            resultado = eDESCONOCIDO
             MessageBox.Show(ex.Message)
             MessageBox.Show(cmd.CommandText)
             Return resultado
@@ -219,7 +219,7 @@ Partial Module General
             Return resultado
 
         Catch ex As OleDbException
-            resultado = GENERAL.eDESCONOCIDO
+            resultado = eDESCONOCIDO
             MessageBox.Show("Rutina de modificar registrador. Error: " & ex.Message)
             MessageBox.Show(cmd.CommandText)
             Return resultado
@@ -319,9 +319,9 @@ Partial Module General
                 Usuario.permisoFichadas = odr.Item("permisoFichadas")
                 Usuario.PermisoInhabilitar = odr.Item("PermisoInhabilitar")
                 If Not IsDBNull(odr.Item("permisoHabilitar")) Then
-                    Usuario.permisohabilitar = odr.Item("Permisohabilitar")
+                    Usuario.permisoHabilitar = odr.Item("permisoHabilitar")
                 Else
-                    Usuario.permisohabilitar = False
+                    Usuario.permisoHabilitar = False
                 End If
                 If Not IsDBNull(odr.Item("PermisoNumerar")) Then
                     Usuario.permisoNumerar = odr.Item("PermisoNumerar")
@@ -389,7 +389,7 @@ Partial Module General
                                 Usuario.PermisoLeer & "','" & Usuario.PermisoBorrar & "','" & _
                                 Usuario.PermisoFechaHora & "','" & Usuario.PermisoReset & "','" & _
                                 Usuario.PermisoInhabilitar & "','" & Usuario.permisoFichadas & "','" & _
-                                Usuario.permisohabilitar & "','" & Usuario.permisoNumerar & "','" & _
+                                Usuario.permisoHabilitar & "','" & Usuario.permisoNumerar & "','" & _
                                 Usuario.permisoSereno & "','" & Usuario.permisoRecorridos & "','" & _
                                 Usuario.permisoRondas & "','" & Usuario.permisoProcesar & "')"
             ocmd.Parameters.Clear()
@@ -408,16 +408,16 @@ Partial Module General
             End While
             odr.Close()
         Catch ex As Exception
-            iResultado = GENERAL.eDESCONOCIDO
+            iResultado = eDESCONOCIDO
             MessageBox.Show("Se ha producido el error: " & ex.Message & ". CMD: " & ocmd.CommandText, "Rutina fAltaUsuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         fAltaUsuario = iResultado
     End Function
 
-    Function fEditarUSuario(ByVal CNX As OleDbConnection, ByVal Usuario As cUsuario) As Integer
+    Function fEditarUsuario(ByVal CNX As OleDbConnection, ByVal Usuario As cUsuario) As Integer
         Dim ocmd As New OleDbCommand
-        fEditarUSuario = 0
+        fEditarUsuario = 0
 
         Try
             ocmd.Connection = CNX
@@ -428,13 +428,13 @@ Partial Module General
 
             Dim odr As OleDbDataReader = ocmd.ExecuteReader
             While odr.Read
-                fEditarUSuario = -8
+                fEditarUsuario = -8
             End While
             odr.Close()
-            If fEditarUSuario < 0 Then
-                Return fEditarUSuario
+            If fEditarUsuario < 0 Then
+                Return fEditarUsuario
             End If
-            ocmd.CommandText = "update usuarios set apellido = ?, nombre = ?, login = ?, permisoCFG = '" & Usuario.PermisoCFG & "', permisoUsuarios = '" & Usuario.PermisoUsuarios & "', permisoEquipos = '" & Usuario.PermisoEquipos & " ', permisoTouchs = '" & Usuario.PermisoTouchs & "', permisoLeer = '" & Usuario.PermisoLeer & " ', permisoBorrar = '" & Usuario.PermisoBorrar & "', permisoFechaHora = '" & Usuario.PermisoFechaHora & " ', permisoReset = '" & Usuario.PermisoReset & "', permisoInhabilitar = '" & Usuario.PermisoInhabilitar & " ', permisoHabilitar = '" & Usuario.permisohabilitar & " ', permisoNumerar = '" & Usuario.permisoNumerar & " ', permisoFichadas = '" & Usuario.permisoFichadas & "', permisoSerenos = '" & Usuario.permisoSereno & "', permisoRecorridos = '" & Usuario.permisoRecorridos & "', permisoRondas = '" & Usuario.permisoRondas & "', permisoPRocesar = '" & Usuario.permisoProcesar & "'"
+            ocmd.CommandText = "update usuarios set apellido = ?, nombre = ?, login = ?, permisoCFG = '" & Usuario.PermisoCFG & "', permisoUsuarios = '" & Usuario.PermisoUsuarios & "', permisoEquipos = '" & Usuario.PermisoEquipos & " ', permisoTouchs = '" & Usuario.PermisoTouchs & "', permisoLeer = '" & Usuario.PermisoLeer & " ', permisoBorrar = '" & Usuario.PermisoBorrar & "', permisoFechaHora = '" & Usuario.PermisoFechaHora & " ', permisoReset = '" & Usuario.PermisoReset & "', permisoInhabilitar = '" & Usuario.PermisoInhabilitar & " ', permisoHabilitar = '" & Usuario.permisoHabilitar & " ', permisoNumerar = '" & Usuario.permisoNumerar & " ', permisoFichadas = '" & Usuario.permisoFichadas & "', permisoSerenos = '" & Usuario.permisoSereno & "', permisoRecorridos = '" & Usuario.permisoRecorridos & "', permisoRondas = '" & Usuario.permisoRondas & "', permisoPRocesar = '" & Usuario.permisoProcesar & "'"
             ocmd.Parameters.Clear()
             ocmd.Parameters.AddWithValue("@apellido", If(Usuario.Apellido, ""))
             ocmd.Parameters.AddWithValue("@nombre", If(Usuario.Nombre, ""))
@@ -445,9 +445,9 @@ Partial Module General
             End If
             ocmd.CommandText += " where idUsuario = " & Usuario.id
             ocmd.ExecuteNonQuery()
-            fEditarUSuario = 0
+            fEditarUsuario = 0
         Catch ex As OleDbException
-            fEditarUSuario = eDESCONOCIDO
+            fEditarUsuario = eDESCONOCIDO
             MessageBox.Show("Error en edicion de usuario. Error: " & ex.Message & " - CMD: " & ocmd.CommandText, "fEditarUsuario", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 

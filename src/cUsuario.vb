@@ -13,7 +13,7 @@ Public Class cUsuario
     Public PermisoFechaHora As String
     Public PermisoReset As String
     Public PermisoInhabilitar As String
-    Public permisohabilitar As String
+    Public permisoHabilitar As String
     Public permisoFichadas As String
     Public permisoNumerar As String
     Public permisoSereno As String
@@ -38,7 +38,7 @@ Public Class cUsuario
         PermisoFechaHora = 1
         permisoFichadas = 1
         PermisoInhabilitar = 1
-        permisohabilitar = 1
+        permisoHabilitar = 1
         PermisoLeer = 1
         PermisoCFG = 1
         PermisoReset = 1

@@ -215,7 +215,7 @@ Public Class cFeriado
 
     End Sub
 End Class
-Public Class cCatergoria
+Public Class cCategoria
     Public IDCategoria As Long
     Public Descripcion As String
     Public ControlAusencia As String
@@ -243,7 +243,7 @@ Public Class cNovedad
     Public Anormalidad As Integer
     Public FeriadoPagaNormales As String
     Public FeriadoPagaExtras As String
-    Public FeraidoCruzaDia As String
+    Public FeriadoCruzaDia As String
     Public Operacion As Integer
     Public Cambio As Boolean
     Public LegajosAnteriores As String

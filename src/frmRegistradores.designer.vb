@@ -42,8 +42,8 @@ Partial Class frmRegistradores
         Me.lblLstID = New System.Windows.Forms.Label()
         Me.lvRegistradores = New DevComponents.DotNetBar.Controls.ListViewEx()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.NuevoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EditarToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmTodos = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmNinguno = New System.Windows.Forms.ToolStripMenuItem()
         Me.BorrarToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
         Me.cmNuevo = New System.Windows.Forms.ToolStripMenuItem()
         Me.cmBorrar = New System.Windows.Forms.ToolStripMenuItem()
@@ -327,21 +327,21 @@ Partial Class frmRegistradores
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NuevoToolStripMenuItem, Me.EditarToolStripMenuItem1, Me.BorrarToolStripMenuItem1, Me.cmNuevo, Me.cmBorrar, Me.cmEditar, Me.ToolStripMenuItem3, Me.cmGrabar, Me.cmCancelar, Me.ToolStripMenuItem4, Me.cmFechaHora, Me.cmProbarConexion, Me.ToolStripSeparator8, Me.SalirToolStripMenuItem1})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmTodos, Me.cmNinguno, Me.BorrarToolStripMenuItem1, Me.cmNuevo, Me.cmBorrar, Me.cmEditar, Me.ToolStripMenuItem3, Me.cmGrabar, Me.cmCancelar, Me.ToolStripMenuItem4, Me.cmFechaHora, Me.cmProbarConexion, Me.ToolStripSeparator8, Me.SalirToolStripMenuItem1})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(219, 268)
         '
-        'NuevoToolStripMenuItem
+        'cmTodos
         '
-        Me.NuevoToolStripMenuItem.Name = "NuevoToolStripMenuItem"
-        Me.NuevoToolStripMenuItem.Size = New System.Drawing.Size(218, 24)
-        Me.NuevoToolStripMenuItem.Text = "Todos"
+        Me.cmTodos.Name = "cmTodos"
+        Me.cmTodos.Size = New System.Drawing.Size(218, 24)
+        Me.cmTodos.Text = "Todos"
         '
-        'EditarToolStripMenuItem1
+        'cmNinguno
         '
-        Me.EditarToolStripMenuItem1.Name = "EditarToolStripMenuItem1"
-        Me.EditarToolStripMenuItem1.Size = New System.Drawing.Size(218, 24)
-        Me.EditarToolStripMenuItem1.Text = "Ninguno"
+        Me.cmNinguno.Name = "cmNinguno"
+        Me.cmNinguno.Size = New System.Drawing.Size(218, 24)
+        Me.cmNinguno.Text = "Ninguno"
         '
         'BorrarToolStripMenuItem1
         '
@@ -803,8 +803,8 @@ Partial Class frmRegistradores
     Friend WithEvents tsmEditar As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmBorrar As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents NuevoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EditarToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmTodos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmNinguno As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BorrarToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents cmNuevo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cmBorrar As System.Windows.Forms.ToolStripMenuItem

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 Public Class frmRegistradores
-    Private Sub NuevoRegistradorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmNuevo.Click
+    Private Sub tsmNuevo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmNuevo.Click
         pNuevoRegistrador()
     End Sub
 
@@ -393,29 +393,29 @@ Public Class frmRegistradores
 
     End Sub
 
-    Private Sub NuevoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmNuevo.Click
+    Private Sub cmNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmNuevo.Click
         pNuevoRegistrador()
     End Sub
 
 
-    Private Sub EditarToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmEditar.Click
+    Private Sub cmEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmEditar.Click
         pEditarRegistrador()
     End Sub
 
 
-    Private Sub EditarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmEditar.Click
+    Private Sub tsmEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmEditar.Click
         pEditarRegistrador()
     End Sub
 
 
-    Private Sub NuevoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoToolStripMenuItem.Click
+    Private Sub cmTodos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmTodos.Click
         Dim I As Integer
         For I = 0 To lvRegistradores.Items.Count - 1
             lvRegistradores.Items(I).Checked = True
         Next
     End Sub
 
-    Private Sub EditarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditarToolStripMenuItem1.Click
+    Private Sub cmNinguno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmNinguno.Click
         Dim I As Integer
         For I = 0 To lvRegistradores.Items.Count - 1
             lvRegistradores.Items(I).Checked = False
@@ -728,7 +728,7 @@ Salir:
         Panel1.Enabled = True
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmFechaHora.Click
+    Private Sub cmFechaHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmFechaHora.Click
 
     End Sub
 
