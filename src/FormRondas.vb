@@ -17,7 +17,7 @@ Public Class FormRondas
 
     Public Sub pNuevaRonda()
         'establece operacion
-        oRonda.operacion = 1
+        oRonda.operacion = tNEW
         ' -1 marks a round with no database row yet, so pMostrarRonda will not overwrite the
         ' cleared fields.
         oRonda.idRonda = -1
@@ -173,7 +173,7 @@ Public Class FormRondas
     Sub pEditarRondas()
 
         'establece operacion
-        oRonda.operacion = 2
+        oRonda.operacion = tEDIT
         'cambia estados de los controles
         pInhabilitarControles()
         pHabilitarControlesEdicion()
@@ -191,13 +191,13 @@ Public Class FormRondas
         pHabilitarControles()
         lvRondas.Select()
         'mostrar la ronda actual
-        If oRonda.operacion > 0 Then
+        If oRonda.operacion > tVIEW Then
             'selecicono xq automaticamente deslecciona
             pSeleccionarRonda(True)
             pMostrarRonda()
         End If
         'establece operacion
-        oRonda.operacion = 0
+        oRonda.operacion = tVIEW
     End Sub
 
     Private Sub pGrabarRonda()
@@ -253,21 +253,21 @@ Public Class FormRondas
 
         '------------------------------------------------------------
         'Alta o Edicion de la ronda en BD
-        If oRonda.operacion = 1 Then
+        If oRonda.operacion = tNEW Then
             'inserta un nuevo registro
             oAud.Operacion = "Alta"
             ' A new round has no previous state to audit.
             oAud.Antes = ""
             iCantidad = fAltaRonda(oCNX, oRonda)
 
-            ' Only 0 lets the audit and the reload below run. -11 shows a message; any other value
-            ' ends without a message and stays in edit mode.
+            ' Only 0 lets the audit and the reload below run. eDESCONOCIDO shows a message; any
+            ' other value ends without a message and stays in edit mode.
             If iCantidad = 0 Then
 
-            ElseIf iCantidad = -11 Then
+            ElseIf iCantidad = eDESCONOCIDO Then
                 MessageBox.Show("error desconocido")
             End If
-        ElseIf oRonda.operacion = 2 Then
+        ElseIf oRonda.operacion = tEDIT Then
             'actualiza la ronda actual
             oAud.Operacion = "Edicion"
 
@@ -275,7 +275,7 @@ Public Class FormRondas
 
             If iCantidad = 0 Then
                 'grabo con exito el registro
-            ElseIf iCantidad = -11 Then
+            ElseIf iCantidad = eDESCONOCIDO Then
                 MessageBox.Show("La ronda no se pudo actualizar debido a un problema desconocido.", "Edicion de recorrido.", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
@@ -291,7 +291,7 @@ Public Class FormRondas
             Catch ex As Exception
                 MessageBox.Show(ex.Message & " cmd: " & oCMD.CommandText, "Rutina pGrabarRonda", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Marking the failure skips the reload, so the controls stay in edit mode.
-                iCantidad = -11
+                iCantidad = eDESCONOCIDO
             End Try
 
         End If
@@ -541,7 +541,7 @@ Public Class FormRondas
         pInhabilitarControles()
         pHabilitarControles()
         'establece operacion
-        oRonda.operacion = 0
+        oRonda.operacion = tVIEW
         pMostrarRonda()
     End Sub
 

@@ -23,7 +23,7 @@ Public Class FormSerenos
         pNuevoSereno()
     End Sub
     Public Sub pNuevoSereno()
-        oSereno.operacion = 1
+        oSereno.operacion = tNEW
         oSereno.idSereno = -1
         pInhabilitarControles()
         pHabilitarControlesEdicion()
@@ -128,7 +128,7 @@ Public Class FormSerenos
     Public Sub pEditarSereno()
         ' Operation codes: 1 is new, 2 is edit, 0 is none. idSereno is left as is, so the save
         ' updates the selected record.
-        oSereno.operacion = 2
+        oSereno.operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         oSereno.Cambio = False
@@ -139,11 +139,11 @@ Public Class FormSerenos
         lvSerenos.Select()
         ' A new entry cleared the fields and an edit changed them, so the focused row is reloaded
         ' and shown again.
-        If oSereno.operacion > 0 Then
+        If oSereno.operacion > tVIEW Then
             pSeleccionarSereno(True)
             pMostrarSereno()
         End If
-        oSereno.operacion = 0
+        oSereno.operacion = tVIEW
     End Sub
     Private Sub btnSalir_Click(sender As Object, e As EventArgs) Handles btnSalir.Click
         Me.Close()
@@ -204,27 +204,27 @@ Public Class FormSerenos
         End If
         If txtDoc.Text.Length > 15 Then txtDoc.Text = Mid(txtDoc.Text, 1, 15)
 
-        If oSereno.operacion = 1 Then
+        If oSereno.operacion = tNEW Then
             oAudi.Operacion = "Alta"
             ' A new record has no prior state, so the before-snapshot is blanked.
             oAudi.Antes = ""
             intResultado = fAltaSereno(oCNX, oSereno)
-            ' 0 means success; -11 is the only failure code given a message here.
+            ' 0 means success; eDESCONOCIDO is the only failure code given a message here.
             If intResultado = 0 Then
-            ElseIf intResultado = -11 Then
+            ElseIf intResultado = eDESCONOCIDO Then
                 MessageBox.Show("error desconocido")
             End If
-        ElseIf oSereno.operacion = 2 Then
+        ElseIf oSereno.operacion = tEDIT Then
             oAudi.Operacion = "Edicion"
 
             intResultado = fEditarSereno(oCNX, oSereno)
             If intResultado = 0 Then
-            ElseIf intResultado = -11 Then
+            ElseIf intResultado = eDESCONOCIDO Then
                 MessageBox.Show("El sereno no se pudo actualizar debido a un problema desconocido.", "Edicion de touch.", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
-        ' If operacion is neither 1 nor 2, intResultado keeps its default of 0, so the audit and
-        ' reload below still run.
+        ' If operacion is neither tNEW nor tEDIT, intResultado keeps its default of 0, so the audit
+        ' and reload below still run.
         If intResultado = 0 Then
             cmd.Connection = oCNX
             Try
@@ -238,7 +238,7 @@ Public Class FormSerenos
                 MessageBox.Show(ex.Message & " cmd: " & cmd.CommandText, "Rutina pGrabarSereno", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' A failed audit write skips the list reload below, but the record change has
                 ' already been written.
-                intResultado = -11
+                intResultado = eDESCONOCIDO
             End Try
         End If
         If intResultado = 0 Then
@@ -260,7 +260,7 @@ Public Class FormSerenos
         pSeleccionarSereno(True)
         pInhabilitarControles()
         pHabilitarControles()
-        oSereno.operacion = 0
+        oSereno.operacion = tVIEW
         pMostrarSereno()
     End Sub
 

@@ -138,7 +138,7 @@ Public Class FormTouchs
         Else
             Exit Sub
         End If
-        If iResultado = -6 Then
+        If iResultado = eDES Then
             MessageBox.Show("Ya existe un punto de control con esa descripcion.", "Puntos de control", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If

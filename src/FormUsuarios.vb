@@ -34,7 +34,7 @@ Public Class formUsuarios
         pLimpiarControles()
         oUsuario.Clave = ""
         oUsuario.cambioClave = False
-        oUsuario.operacion = 1
+        oUsuario.operacion = tNEW
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         txtApellido.Select()
@@ -119,11 +119,11 @@ Public Class formUsuarios
 
     Private Sub btnCancelar_Click(sender As Object, e As EventArgs)
         pInhabilitarControles()
-        oUsuario.operacion = 0
+        oUsuario.operacion = tVIEW
     End Sub
 
     Private Sub lvUsuarios_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles lvUsuarios.ColumnClick
-        Dim sCriterio As String, sOrderBy As String
+        Dim sCriterio As String
 
         sCriterio = "select * from usuarios "
 
@@ -160,7 +160,7 @@ Public Class formUsuarios
         pHabilitarControles()
         pSeleccionarUsuario(True)
         pMostrarUsuario()
-        oUsuario.operacion = 0
+        oUsuario.operacion = tVIEW
     End Sub
     Private Sub lvUsuarios_MouseClick(sender As Object, e As MouseEventArgs) Handles lvUsuarios.MouseClick
     End Sub
@@ -170,7 +170,6 @@ Public Class formUsuarios
     End Sub
 
     Private Sub pSeleccionarUsuario(bItmFocused As Boolean)
-        Dim sCriterio As String
         Dim i As Integer, e As Integer
 
         If lvUsuarios.Items.Count > 0 Then
@@ -308,7 +307,7 @@ Public Class formUsuarios
             MessageBox.Show("No se ha seleccionado ningun usuario", "Edicion Usuario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        oUsuario.operacion = 2
+        oUsuario.operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         txtApellido.Select()
@@ -345,7 +344,7 @@ Public Class formUsuarios
     End Sub
 
     Private Sub pBorrarUsuario()
-        Dim cmd As New OleDbCommand, sMensaje As String, cBorrados As Integer
+        Dim cmd As New OleDbCommand, cBorrados As Integer
         Dim iFila As Integer
         Dim oAuditoria As New cAuditoria
 
@@ -469,7 +468,7 @@ Public Class formUsuarios
                             oUsuario.PermisoInhabilitar & ", Hab: " & oUsuario.permisoHabilitar & ", Num: " & oUsuario.permisoNumerar & _
                             ", Fich: " & oUsuario.permisoFichadas & ", Ser: " & oUsuario.permisoSereno & ", Rec: " & oUsuario.permisoRecorridos & _
                             ", Ron: " & oUsuario.permisoRondas & ", Proc: " & oUsuario.permisoProcesar
-        If oUsuario.operacion = 0 Then
+        If oUsuario.operacion = tVIEW Then
             MessageBox.Show("No hay ningun usuario editado o para dar de alta", "Grabacion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -516,7 +515,7 @@ Public Class formUsuarios
         End If
 
         If txtClave.Text = "" Then
-            If oUsuario.operacion = 1 Then
+            If oUsuario.operacion = tNEW Then
                 If MessageBox.Show("No ha ingresado una clave para el usaurio, desea contiuar grabando de todas formas?.", "Confirmacion", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
                     txtClave.Select()
                     Exit Sub
@@ -641,14 +640,14 @@ Public Class formUsuarios
                             ", Fich: " & oUsuario.permisoFichadas & ", Ser: " & oUsuario.permisoSereno & ", Rec: " & oUsuario.permisoRecorridos & _
                             ", Ron: " & oUsuario.permisoRondas & ", Proc: " & oUsuario.permisoProcesar
 
-        If oUsuario.operacion = 1 Then
+        If oUsuario.operacion = tNEW Then
             oAuditoria.Antes = ""
             oAuditoria.Operacion = "Alta"
             idTmp = fAltaUsuario(oCNX, oUsuario)
             If idTmp > 0 Then
                 oUsuario.id = idTmp
             Else
-                If idTmp = -8 Then
+                If idTmp = eLOGIN Then
                     MessageBox.Show("El usuario ingresado ya existe, selecciones otro codigo para ingreso al sistema.", "Alta de usuario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtLogin.Select()
                     txtLogin.SelectAll()
@@ -665,7 +664,7 @@ Public Class formUsuarios
             If idTmp = 0 Then
                 MessageBox.Show("Se ha actualizado al usuario con exito.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                If idTmp = -8 Then
+                If idTmp = eLOGIN Then
                     MessageBox.Show("No se actualizaron los datos del usuario por que el usuario (login) ingresado ya existe.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtLogin.Select()
                     txtLogin.SelectAll()
@@ -714,7 +713,7 @@ Public Class formUsuarios
         pCargarListaUsuarios("select * from usuarios order by login", lvUsuarios)
         Me.pSeleccionarUsuario(False)
         Me.pMostrarUsuario()
-        oUsuario.operacion = 0
+        oUsuario.operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
     End Sub
@@ -816,7 +815,7 @@ Public Class formUsuarios
     Private Sub pCancelarUsuario()
         pInhabilitarControles()
         pHabilitarControles()
-        oUsuario.operacion = 0
+        oUsuario.operacion = tVIEW
     End Sub
 
     Private Sub btnSalir_Click_1(sender As Object, e As EventArgs)

@@ -152,10 +152,10 @@ Partial Module General
             pFijarParametros(ocmd, oJustificacion.Codigo)
             oReader = ocmd.ExecuteReader
             Do While oReader.Read()
-                ' Codes returned to the caller: -9 when the code is taken, -6 when the description
-                ' is taken. If both are taken, the description check runs later and -6 wins. With
-                ' no duplicates iRes keeps its default of 0.
-                iRes = -9
+                ' Codes returned to the caller: eCODIGO when the code is taken, eDES when the
+                ' description is taken. If both are taken, the description check runs later and
+                ' eDES wins. With no duplicates iRes keeps its default of 0.
+                iRes = eCODIGO
                 bAlta = False
             Loop
             oReader.Close()
@@ -165,7 +165,7 @@ Partial Module General
             pFijarParametros(ocmd, oJustificacion.Descripcion)
             oReader = ocmd.ExecuteReader
             Do While oReader.Read()
-                iRes = -6
+                iRes = eDES
                 bAlta = False
             Loop
             oReader.Close()
@@ -253,7 +253,6 @@ Partial Module General
 
     Function fEditarNovedad(ByVal CNX As OleDbConnection, ByVal oNovedad As cNovedad) As Integer
         Dim ocmd As New OleDbCommand
-        Dim oReader As OleDbDataReader
         Dim bAlta As Boolean
         Dim iRes As Integer
 
@@ -313,7 +312,7 @@ Partial Module General
             pFijarParametros(ocmd, touch.Descripcion)
             oReader = ocmd.ExecuteReader
             Do While oReader.Read()
-                iRes = -6
+                iRes = eDES
                 bAlta = False
             Loop
             oReader.Close()
@@ -352,7 +351,6 @@ Partial Module General
 
     Function fEditarTouch(ByVal CNX As OleDbConnection, ByVal touch As cTouch) As Integer
         Dim ocmd As New OleDbCommand
-        Dim oReader As OleDbDataReader
         Dim bAlta As Boolean
         Dim iRes As Integer
 
@@ -405,9 +403,9 @@ Partial Module General
             pFijarParametros(ocmd, sereno.Apynom)
             oReader = ocmd.ExecuteReader
             Do While oReader.Read()
-                ' Codes returned: -2 when the name is taken, -5 when the document is taken. If
-                ' both are taken, -5 wins because it is checked last.
-                iRes = -2
+                ' Codes returned: eAPYNOM when the name is taken, eDOC when the document is taken.
+                ' If both are taken, eDOC wins because it is checked last.
+                iRes = eAPYNOM
                 bAlta = False
             Loop
             oReader.Close()
@@ -416,7 +414,7 @@ Partial Module General
             pFijarParametros(ocmd, sereno.Documento)
             oReader = ocmd.ExecuteReader
             Do While oReader.Read()
-                iRes = -5
+                iRes = eDOC
                 bAlta = False
             Loop
             oReader.Close()
@@ -452,7 +450,6 @@ Partial Module General
 
     Function fEditarSereno(ByVal CNX As OleDbConnection, ByVal sereno As cSereno) As Integer
         Dim ocmd As New OleDbCommand
-        Dim oReader As OleDbDataReader
         Dim bAlta As Boolean
         Dim iRes As Integer
 
@@ -580,7 +577,6 @@ Partial Module General
 
     Function fEditarRecorrido(ByVal CNX As OleDbConnection, ByVal recorrido As cRecorrido) As Integer
         Dim ocmd As New OleDbCommand
-        Dim oReader As OleDbDataReader
         Dim bAlta As Boolean
         Dim iRes As Integer
 
@@ -666,8 +662,8 @@ Partial Module General
             pFijarParametros(ocmd, ronda.Descripcion)
             oReader = ocmd.ExecuteReader
             Do While oReader.Read()
-                ' -6 means another round already has this description, and nothing is inserted.
-                iRes = -6
+                ' eDES means another round already has this description, and nothing is inserted.
+                iRes = eDES
                 bAlta = False
             Loop
             oReader.Close()
@@ -710,7 +706,6 @@ Partial Module General
 
     Function fEditarRonda(ByVal CNX As OleDbConnection, ByVal ronda As cRonda) As Integer
         Dim ocmd As New OleDbCommand
-        Dim oReader As OleDbDataReader
         Dim bAlta As Boolean
         Dim iRes As Integer
 

@@ -32,7 +32,6 @@ Partial Module General
             End If
             lvRegistraciones.Items.Clear()
 
-            Dim bRellenar As Boolean = False
             oDr = oCMD.ExecuteReader
 
             Dim nCont As Integer = 0
@@ -120,7 +119,6 @@ Partial Module General
             lvTouchs.Items.Clear()
 
             Dim oDr As OleDb.OleDbDataReader
-            Dim bRellenar As Boolean = False
             oDr = oCMD.ExecuteReader
 
             Dim nCont As Integer = 0
@@ -436,7 +434,6 @@ Partial Module General
     Public Function fValidarFecha(sFecha As String) As Boolean
 
         Dim oFecha As Date
-        Dim nCont As Integer
 
         Try
             oFecha = CDate(sFecha)

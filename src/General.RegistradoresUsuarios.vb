@@ -146,7 +146,7 @@ Partial Module General
             cmd.Parameters.AddWithValue("@descripcion", If(Registrador.Descripcion, ""))
             odr = cmd.ExecuteReader
             While odr.Read
-                resultado = -6
+                resultado = eDES
             End While
             odr.Close()
 
@@ -199,7 +199,7 @@ Partial Module General
             cmd.Parameters.AddWithValue("@idreloj", Registrador.IDRegistrador)
             odr = cmd.ExecuteReader
             While odr.Read
-                resultado = -6
+                resultado = eDES
             End While
             odr.Close()
             If resultado < 0 Then Return resultado
@@ -371,7 +371,7 @@ Partial Module General
             If CNX.State = ConnectionState.Closed Then CNX.Open()
             odr = ocmd.ExecuteReader
             While odr.Read
-                iResultado = -8
+                iResultado = eLOGIN
             End While
             odr.Close()
             If iResultado < 0 Then
@@ -428,7 +428,7 @@ Partial Module General
 
             Dim odr As OleDbDataReader = ocmd.ExecuteReader
             While odr.Read
-                fEditarUsuario = -8
+                fEditarUsuario = eLOGIN
             End While
             odr.Close()
             If fEditarUsuario < 0 Then

@@ -331,33 +331,33 @@ Public Class frmRegistradores
             oBitacora.Operacion = "Alta"
             oBitacora.Antes = ""
             iRes = fAltaRegistrador(oCNX, oRegistrador)
-            ' fAltaRegistrador returns the new ID when greater than 0. It returns -6 for a
-            ' duplicate description and -11 for any other failure. The -11 case does not exit, so
-            ' the list is still reloaded.
+            ' fAltaRegistrador returns the new ID when greater than 0. It returns eDES for a
+            ' duplicate description and eDESCONOCIDO for any other failure. The eDESCONOCIDO case
+            ' does not exit, so the list is still reloaded.
             If iRes > 0 Then
                 ' The new ID is kept so that pSeleccionarRegistrador(False) can find and reselect
                 ' this device after the list is reloaded.
                 oRegistrador.IDRegistrador = iRes
                 MessageBox.Show("Se ha realizado el alta del registrador correctamente.", "Alta exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 pMostrarRegistrador()
-            ElseIf iRes = -6 Then
+            ElseIf iRes = eDES Then
                 MessageBox.Show("No se puede realizar el alta por que la descripcion ya existe", "Descripcion duplicada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 txtDescripcion.Select()
                 txtDescripcion.SelectAll()
                 ' The duplicate-description case exits before the list reload, keeping the entered
                 ' values in the controls.
                 Exit Sub
-            ElseIf iRes = -11 Then
+            ElseIf iRes = eDESCONOCIDO Then
                 MessageBox.Show("Error desconocidio")
             End If
         Else
             oBitacora.Operacion = "Edicion"
             iRes = fModificarRegistrador(oCNX, oRegistrador)
-            ' fModificarRegistrador returns 0 on success and -6 when the description already
+            ' fModificarRegistrador returns 0 on success and eDES when the description already
             ' belongs to another device.
             If iRes = 0 Then
                 MessageBox.Show("Se han actualizado los datos del registrador", "Confirmacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ElseIf iRes = -6 Then
+            ElseIf iRes = eDES Then
                 MessageBox.Show("No se pueden actualizar los datos por que la descripcion ya existe", "Descripcion duplicada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 txtDescripcion.Select()
                 txtDescripcion.SelectAll()
