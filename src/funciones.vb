@@ -41,7 +41,7 @@ Module Funciones
             End If
             ' 1500 gives "01+00" (next day) and -60 gives "23-00" (previous day). Only one day
             ' either side is folded in.
-            sHora = Format(CInt(iMinutos \ 60), "00") & dia & Format(CInt(iMinutos Mod 60), "00")
+            sHora = Format(iMinutos \ 60, "00") & dia & Format(iMinutos Mod 60, "00")
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Rutina fHoraIntStr", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -85,7 +85,7 @@ Module Funciones
                 If iMinutos < 0 Then iMinutos = iMinutos * (-1)
                 ' The sign is dropped and hours are padded to three digits. For example, -125
                 ' gives "002:05".
-                sHora = Format(CInt(iMinutos \ 60), "000") & ":" & Format(CInt(iMinutos Mod 60), "00")
+                sHora = Format(iMinutos \ 60, "000") & ":" & Format(iMinutos Mod 60, "00")
             Catch ex As Exception
                 MessageBox.Show("Error: " & ex.Message, "Rutina fHoraIntStrAvz", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -455,8 +455,8 @@ sin_error:
     End Function
     Public Function fOrdenarFichadas(ByVal fLista As List(Of cFichada)) As List(Of cFichada)
         Dim i, j As Integer
-        Dim Temp As New cFichada
-        Dim oListaOrdenada As New List(Of cFichada)
+        Dim Temp As cFichada
+        Dim oListaOrdenada As List(Of cFichada)
 
         ' This is the caller's own list, not a copy, so it is reordered in place and the same list
         ' is returned.
@@ -497,7 +497,7 @@ sin_error:
     End Function
     Public Function fTipoFrecuenciaTipo(ByVal sTipo As String) As Integer
         ' An unrecognised label gives 1 (Minutos). fMsgFrecuenciaTipo gives "" for unknown codes.
-        Dim iRet As Object = 1
+        Dim iRet As Integer = 1
         Select Case sTipo
             Case "Horas"
                 iRet = 0
@@ -689,7 +689,7 @@ sin_error:
         Dim sRet As String = ""
         For i As Integer = 1 To sDato.Length
             ' Codes are not padded, so a code below 16 gives one hex digit. "AB" gives "4142".
-            sRet = sRet & Hex(CStr(Asc(Mid(sDato, i, 1))))
+            sRet = sRet & Hex(Asc(Mid(sDato, i, 1)))
         Next
         Return sRet
     End Function
@@ -1254,7 +1254,7 @@ sin_error:
     End Function
     Public Function fInterlinearLista(ByVal lvLista As ListView, ByVal fColor As Color) As ListView
         Dim i, j As Integer
-        Dim oLista As New ListView
+        Dim oLista As ListView
         oLista = lvLista
         For i = 0 To oLista.Items.Count - 1
             ' The list is modified in place. Rows 1, 3, 5 and so on get the color. Sub-item 0 is
@@ -1320,9 +1320,7 @@ sin_error:
             cksum = cksum Xor Val("&H" & Left(Right(dato, sz - i), 2))
             i = i + 1
         Next
-        Dim zchk As Object
         ' Hex adds no zero padding, so a result below 16 comes back as a single digit.
-        zchk = Hex(cksum)
-        Return zchk
+        Return Hex(cksum)
     End Function
 End Module
