@@ -36,7 +36,7 @@ Partial Class FormRondas
         Me.chkViernes = New System.Windows.Forms.CheckBox()
         Me.chkJueves = New System.Windows.Forms.CheckBox()
         Me.chkMiercoles = New System.Windows.Forms.CheckBox()
-        Me.chkMArtes = New System.Windows.Forms.CheckBox()
+        Me.chkMartes = New System.Windows.Forms.CheckBox()
         Me.chkLunes = New System.Windows.Forms.CheckBox()
         Me.txtVec = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.txtFre = New DevComponents.DotNetBar.Controls.TextBoxX()
@@ -213,7 +213,7 @@ Partial Class FormRondas
         Me.GroupBox1.Controls.Add(Me.chkViernes)
         Me.GroupBox1.Controls.Add(Me.chkJueves)
         Me.GroupBox1.Controls.Add(Me.chkMiercoles)
-        Me.GroupBox1.Controls.Add(Me.chkMArtes)
+        Me.GroupBox1.Controls.Add(Me.chkMartes)
         Me.GroupBox1.Controls.Add(Me.chkLunes)
         Me.GroupBox1.ForeColor = System.Drawing.Color.DarkRed
         Me.GroupBox1.Location = New System.Drawing.Point(312, 244)
@@ -273,15 +273,15 @@ Partial Class FormRondas
         Me.chkMiercoles.Text = "Miercoles"
         Me.chkMiercoles.UseVisualStyleBackColor = True
         '
-        'chkMArtes
+        'chkMartes
         '
-        Me.chkMArtes.AutoSize = True
-        Me.chkMArtes.Location = New System.Drawing.Point(46, 54)
-        Me.chkMArtes.Name = "chkMArtes"
-        Me.chkMArtes.Size = New System.Drawing.Size(73, 21)
-        Me.chkMArtes.TabIndex = 1
-        Me.chkMArtes.Text = "Martes"
-        Me.chkMArtes.UseVisualStyleBackColor = True
+        Me.chkMartes.AutoSize = True
+        Me.chkMartes.Location = New System.Drawing.Point(46, 54)
+        Me.chkMartes.Name = "chkMartes"
+        Me.chkMartes.Size = New System.Drawing.Size(73, 21)
+        Me.chkMartes.TabIndex = 1
+        Me.chkMartes.Text = "Martes"
+        Me.chkMartes.UseVisualStyleBackColor = True
         '
         'chkLunes
         '
@@ -876,7 +876,7 @@ Partial Class FormRondas
     Friend WithEvents chkViernes As System.Windows.Forms.CheckBox
     Friend WithEvents chkJueves As System.Windows.Forms.CheckBox
     Friend WithEvents chkMiercoles As System.Windows.Forms.CheckBox
-    Friend WithEvents chkMArtes As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMartes As System.Windows.Forms.CheckBox
     Friend WithEvents chkLunes As System.Windows.Forms.CheckBox
     Friend WithEvents txtVec As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents txtFre As DevComponents.DotNetBar.Controls.TextBoxX

@@ -41,7 +41,7 @@ Public Class FormRondas
         txtVec.Text = ""
         'dias de la ronda
         chkLunes.Checked = False
-        chkMArtes.Checked = False
+        chkMartes.Checked = False
         chkMiercoles.Checked = False
         chkJueves.Checked = False
         chkViernes.Checked = False
@@ -94,7 +94,7 @@ Public Class FormRondas
             cbSerenos.Text = fBuscarDescripcion("select ser_apynom as descripcion  from serenos where idsereno = " & oRonda.idSereno, oCNX)
             cbRecorridos.Text = fBuscarDescripcion("select rec_descripcion as descripcion from recorridos where idrecorrido = " & oRonda.idRecorrido, oCNX)
             chkLunes.Checked = oRonda.fDiaActivo("Lunes")
-            chkMArtes.Checked = oRonda.fDiaActivo("Martes")
+            chkMartes.Checked = oRonda.fDiaActivo("Martes")
             chkMiercoles.Checked = oRonda.fDiaActivo("Miercoles")
             chkJueves.Checked = oRonda.fDiaActivo("Jueves")
             chkViernes.Checked = oRonda.fDiaActivo("Viernes")
@@ -183,7 +183,7 @@ Public Class FormRondas
     End Sub
 
     ''' <summary>
-    ''' Operacion 1 means new and 2 means edit. On cancel it returns to 0.
+    ''' Operacion tNEW means new and tEDIT means edit. On cancel it returns to tVIEW.
     ''' </summary>
     Public Sub pCancelarRonda()
         'cambia estados de los controles
@@ -204,7 +204,7 @@ Public Class FormRondas
         'actualiza los datos de la ronda
         Dim oCMD As New OleDb.OleDbCommand()
         Dim oAud As New cAuditoria
-        Dim iCantidad As Integer
+        Dim iResultado As Integer
 
         oAud.Usuario = oUsuarioLogueado.id
         oAud.Fecha = Now
@@ -231,7 +231,7 @@ Public Class FormRondas
         oRonda.idRecorrido = fBuscarID("select idrecorrido as id from recorridos where rec_descripcion = '" & Replace(Trim(cbRecorridos.Text), "'", "''") & "'", oCNX)
         oRonda.Dias = ""
         If chkLunes.Checked Then oRonda.Dias = "L"
-        If chkMArtes.Checked Then oRonda.Dias += "M"
+        If chkMartes.Checked Then oRonda.Dias += "M"
         If chkMiercoles.Checked Then oRonda.Dias += "I"
         If chkJueves.Checked Then oRonda.Dias += "J"
         If chkViernes.Checked Then oRonda.Dias += "V"
@@ -258,30 +258,30 @@ Public Class FormRondas
             oAud.Operacion = "Alta"
             ' A new round has no previous state to audit.
             oAud.Antes = ""
-            iCantidad = fAltaRonda(oCNX, oRonda)
+            iResultado = fAltaRonda(oCNX, oRonda)
 
             ' Only 0 lets the audit and the reload below run. eDESCONOCIDO shows a message; any
             ' other value ends without a message and stays in edit mode.
-            If iCantidad = 0 Then
+            If iResultado = 0 Then
 
-            ElseIf iCantidad = eDESCONOCIDO Then
+            ElseIf iResultado = eDESCONOCIDO Then
                 MessageBox.Show("error desconocido")
             End If
         ElseIf oRonda.operacion = tEDIT Then
             'actualiza la ronda actual
             oAud.Operacion = "Edicion"
 
-            iCantidad = fEditarRonda(oCNX, oRonda)
+            iResultado = fEditarRonda(oCNX, oRonda)
 
-            If iCantidad = 0 Then
+            If iResultado = 0 Then
                 'grabo con exito el registro
-            ElseIf iCantidad = eDESCONOCIDO Then
+            ElseIf iResultado = eDESCONOCIDO Then
                 MessageBox.Show("La ronda no se pudo actualizar debido a un problema desconocido.", "Edicion de recorrido.", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
 
         'grabar auditoria
-        If iCantidad = 0 Then
+        If iResultado = 0 Then
             ' The audit is written only after the round itself was saved.
             oCMD.Connection = oCNX
             Try
@@ -291,12 +291,12 @@ Public Class FormRondas
             Catch ex As Exception
                 MessageBox.Show(ex.Message & " cmd: " & oCMD.CommandText, "Rutina pGrabarRonda", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Marking the failure skips the reload, so the controls stay in edit mode.
-                iCantidad = eDESCONOCIDO
+                iResultado = eDESCONOCIDO
             End Try
 
         End If
 
-        If iCantidad = 0 Then
+        If iResultado = 0 Then
 
             'muestra registros
             pCargarRondas("select * from rondas order by ron_descripcion", lvRondas)
@@ -404,7 +404,7 @@ Public Class FormRondas
             End If
 
             'Actualizo variable global para informar tablas siguientes cada vez que hay deletes
-            oTouch.Operacion = 0
+            oTouch.Operacion = tVIEW
             pCargarRondas("select * from rondas order by ron_descripcion", lvRondas)
             pSeleccionarRonda(False)
             'mostramos

@@ -353,7 +353,7 @@ Public Class FormSerenos
             Else
                 MessageBox.Show("Se ha borrado correctamente el sereno", "Baja exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            oTouch.Operacion = 0
+            oTouch.Operacion = tVIEW
             pCargarSerenos("select * from serenos order by ser_apynom", lvSerenos)
             ' The deleted id no longer matches a row, so the first row becomes selected.
             pSeleccionarSereno(False)
