@@ -13,7 +13,7 @@ Public Class FormAuditoria
 
         cbUsuario.Items.Clear()
         sSQL = "select apellido + ', ' + nombre as descripcion from usuarios order by login asc"
-        If oSistemaCFG.tipoBD = "PostgreSQL" Then
+        If oSistemaCFG.tipoBD = bdPG Then
             ' PostgreSQL joins text with || instead of +.
             sSQL = "select apellido || ', ' || nombre as descripcion from usuarios order by login asc"
         End If
@@ -27,11 +27,11 @@ Public Class FormAuditoria
         cbFuncion.Items.Add("Puntos de control")
         cbFuncion.Items.Add("Comunicacion")
 
-        If oSistemaCFG.tipoBD = "SQL-Server" Then
+        If oSistemaCFG.tipoBD = bdSQL Then
             ' Style 103 reads the built text as day/month/year.
             sSQL = "Select * from auditoria where aud_fecha >= convert(datetime,'" & Format(Now.Day, "00") & "/" & Format(Now.Month, "00") & "/" & Now.Year & "', 103)  order by idauditoria"
         Else
-            If oSistemaCFG.tipoBD = "PostgreSQL" Then
+            If oSistemaCFG.tipoBD = bdPG Then
                 sSQL = "Select * from auditoria where aud_fecha >= '" & Format(Now, "dd/MM/yyyy") & " 00:00' order by idauditoria"
             Else
                 ' Access date literals go between # and are read month first, hence MM/dd/yyyy
@@ -54,12 +54,12 @@ Public Class FormAuditoria
         Dim sSQL As String
 
 
-        If oSistemaCFG.tipoBD = "SQL-Server" Then
+        If oSistemaCFG.tipoBD = bdSQL Then
             ' Style 103 reads the text as day/month/year. Taking dates before the day after the end
             ' date takes in the whole last day.
             sSQL = "select * from auditoria where aud_fecha >= convert(datetime,'" & Format(dtiDesde.Value, "dd/MM/yyyy") & "', 103) and aud_fecha < convert(datetime,'" & Format(dtiHasta.Value.AddDays(1), "dd/MM/yyyy") & "', 103) "
         Else
-            If oSistemaCFG.tipoBD = "PostgreSQL" Then
+            If oSistemaCFG.tipoBD = bdPG Then
                 sSQL = "select * from auditoria where aud_fecha >= '" & Format(dtiDesde.Value, "dd/MM/yyyy") & " 00:00:00' " & " and aud_fecha <= '" & Format(dtiHasta.Value, "dd/MM/yyyy") & " 23:59:59'"
             Else
                 sSQL = "select * from auditoria where aud_fecha >= #" & Format(dtiDesde.Value, "MM/dd/yyyy") & " 00:00:00# " & " and aud_fecha <= #" & Format(dtiHasta.Value, "MM/dd/yyyy") & " 23:59:59#"

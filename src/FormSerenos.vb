@@ -126,8 +126,8 @@ Public Class FormSerenos
         lvSerenos.Select()
     End Sub
     Public Sub pEditarSereno()
-        ' Operation codes: 1 is new, 2 is edit, 0 is none. idSereno is left as is, so the save
-        ' updates the selected record.
+        ' Operation codes: tNEW is new, tEDIT is edit, tVIEW is none. idSereno is left as is, so the
+        ' save updates the selected record.
         oSereno.operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()

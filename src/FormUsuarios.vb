@@ -681,7 +681,7 @@ Public Class formUsuarios
             Try
                 cmd.Connection = oCNX
                 If oCNX.State = ConnectionState.Closed Then oCNX.Open()
-                If oSistemaCFG.tipoBD = "SQL-Server" Then
+                If oSistemaCFG.tipoBD = bdSQL Then
                     sFecha = oAuditoria.Fecha.Year & "-" & Format(oAuditoria.Fecha.Month, "00") & "-" & Format(oAuditoria.Fecha.Day, "00") & " " & _
                              Format(oAuditoria.Fecha.Hour, "00") & ":" & Format(oAuditoria.Fecha.Minute, "00") & ":" & Format(oAuditoria.Fecha.Second, "00")
                     cmd.CommandText = "insert into auditoria (aud_fecha, aud_idusuario, aud_funcion, aud_antes, aud_despues , aud_operacion) " & _

@@ -37,7 +37,7 @@ Public Class sistemaCFG
         nombreBD = ""
         claveBD = ""
         CompactarBase = False
-        tipoBD = "Access"
+        tipoBD = bdACC
         TimeOut = 1
         Reintentos = 1
 
