@@ -102,7 +102,7 @@ Partial Class FormPrincipal
     Friend WithEvents lblUsuario As System.Windows.Forms.Label
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents txtREintentos As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtReintentos As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents txtTimeOut As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents ebgRondas As DevComponents.DotNetBar.ExplorerBarGroupItem

@@ -196,7 +196,7 @@ Partial Public Class FormPrincipal
         txtEmpresa.Text = oSistemaCFG.Empresa
         txtCUIT.Text = oSistemaCFG.CUIT
         txtTimeOut.Text = oSistemaCFG.TimeOut
-        txtREintentos.Text = oSistemaCFG.Reintentos
+        txtReintentos.Text = oSistemaCFG.Reintentos
         txtServidorBD.Text = If(oSistemaCFG.tipoBD = bdACC, oSistemaCFG.DirBaseDatos, oSistemaCFG.servidorBD)
         txtBD.Text = oSistemaCFG.nombreBD
         txtUsuarioBD.Text = oSistemaCFG.usuarioBD
@@ -226,7 +226,7 @@ Partial Public Class FormPrincipal
         Dim oCmd As New OleDb.OleDbCommand
         Try
             Dim iTimeOut As Integer = CInt(txtTimeOut.Text)
-            Dim iReintentos As Integer = CInt(txtREintentos.Text)
+            Dim iReintentos As Integer = CInt(txtReintentos.Text)
             oAud.Antes = "Empresa: " & oSistemaCFG.Empresa & "; CUIT: " & oSistemaCFG.CUIT & "; TimeOut: " & oSistemaCFG.TimeOut & "; Reintentos: " & oSistemaCFG.Reintentos & "; BD: " & oSistemaCFG.tipoBD
             oSistemaCFG.Empresa = Trim(txtEmpresa.Text)
             oSistemaCFG.CUIT = Trim(txtCUIT.Text)

@@ -80,7 +80,7 @@ Partial Class FormPrincipal
         Me.panelCFG = New System.Windows.Forms.Panel
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.LabelX2 = New DevComponents.DotNetBar.LabelX
-        Me.txtREintentos = New DevComponents.DotNetBar.Controls.TextBoxX
+        Me.txtReintentos = New DevComponents.DotNetBar.Controls.TextBoxX
         Me.LabelX3 = New DevComponents.DotNetBar.LabelX
         Me.txtTimeOut = New DevComponents.DotNetBar.Controls.TextBoxX
         Me.btnGrabarCFGSistema = New System.Windows.Forms.Button
@@ -1012,7 +1012,7 @@ Partial Class FormPrincipal
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.LabelX2)
-        Me.GroupBox1.Controls.Add(Me.txtREintentos)
+        Me.GroupBox1.Controls.Add(Me.txtReintentos)
         Me.GroupBox1.Controls.Add(Me.LabelX3)
         Me.GroupBox1.Controls.Add(Me.txtTimeOut)
         Me.GroupBox1.ForeColor = System.Drawing.Color.DarkRed
@@ -1035,17 +1035,17 @@ Partial Class FormPrincipal
         Me.LabelX2.TabIndex = 4
         Me.LabelX2.Text = "Reintentos"
         '
-        'txtREintentos
+        'txtReintentos
         '
         '
         '
         '
-        Me.txtREintentos.Border.Class = "TextBoxBorder"
-        Me.txtREintentos.Location = New System.Drawing.Point(299, 33)
-        Me.txtREintentos.Margin = New System.Windows.Forms.Padding(4)
-        Me.txtREintentos.Name = "txtREintentos"
-        Me.txtREintentos.Size = New System.Drawing.Size(62, 22)
-        Me.txtREintentos.TabIndex = 5
+        Me.txtReintentos.Border.Class = "TextBoxBorder"
+        Me.txtReintentos.Location = New System.Drawing.Point(299, 33)
+        Me.txtReintentos.Margin = New System.Windows.Forms.Padding(4)
+        Me.txtReintentos.Name = "txtReintentos"
+        Me.txtReintentos.Size = New System.Drawing.Size(62, 22)
+        Me.txtReintentos.TabIndex = 5
         '
         'LabelX3
         '

@@ -152,7 +152,7 @@ Partial Module General
     ''' <summary>
     ''' Returns 0 when the row is inserted, 1 when the insert fails and 2 when the line is too long.
     ''' </summary>
-    Public Function fGrabarFichada(idREloj As Long, sFichada As String, controlDuplicado As Boolean, CNX As OleDb.OleDbConnection) As Integer
+    Public Function fGrabarFichada(idReloj As Long, sFichada As String, controlDuplicado As Boolean, CNX As OleDb.OleDbConnection) As Integer
 
         Dim cRetorno As Integer
         Dim oCMD As New OleDb.OleDbCommand
@@ -186,7 +186,7 @@ Partial Module General
 
             Try
                 oCMD.CommandText = "INSERT INTO fichadas (idReloj, numeroReloj, fechaTexto, horaTexto, horaMinutos, touch, evento) " &
-                                    "VALUES (" & idREloj & ", ?, ?, ?, " & nHoraMinutos & ", ?, ?)"
+                                    "VALUES (" & idReloj & ", ?, ?, ?, " & nHoraMinutos & ", ?, ?)"
                 ' OleDb binds parameters by position, not by name. These AddWithValue calls must
                 ' stay in the same order as the ? marks in the INSERT.
                 oCMD.Parameters.AddWithValue("@numeroReloj", sLectora)

@@ -155,7 +155,7 @@ Partial Module General
     Public Const msgFALTAREG As String = "R"
     Public Const msgPSP As String = "P"
     Public Const msgPAUSA_HORARIO As String = "H"
-    Public Const smgPAUSA_EXCESO As String = "E"
+    Public Const msgPAUSA_EXCESO As String = "E"
 
     Public Const cptoNormales As Integer = 1
     Public Const cptoExtrasId3 As Integer = 3

@@ -1268,7 +1268,7 @@ sin_error:
         Next
         Return oLista
     End Function
-    Public Function fesDigitoHexa(ByVal sNumero As String) As Boolean
+    Public Function fEsDigitoHexa(ByVal sNumero As String) As Boolean
         Dim i As Integer
         ' An empty string returns True.
         For i = 0 To sNumero.Length - 1
@@ -1286,11 +1286,11 @@ sin_error:
         Next
         Return True
     End Function
-    Public Function fFormatearTexto(ByVal sTexto As String, ByVal iLongitud As Integer, ByVal sCaracterRelleno As String, ByVal alieadoIzquierda As Boolean) As String
+    Public Function fFormatearTexto(ByVal sTexto As String, ByVal iLongitud As Integer, ByVal sCaracterRelleno As String, ByVal alineadoIzquierda As Boolean) As String
         If iLongitud = 0 Then Return sTexto
         Dim j As Integer = 0
         Dim sRes As String = ""
-        If alieadoIzquierda Then
+        If alineadoIzquierda Then
             sRes = sTexto
             ' Text already at or over iLongitud is returned unchanged. A filler longer than one
             ' character is repeated once per missing position. ("42", 5, "0", False) gives
